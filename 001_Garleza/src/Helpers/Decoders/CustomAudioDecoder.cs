@@ -1,0 +1,23 @@
+using System;
+using Garleza.Utilities;
+using QuartzTypeLib;
+
+namespace Garleza.Helpers.Decoders
+{
+	/// <summary>
+	/// Summary description for CustomAudioDecoder.
+	/// </summary>
+	public class CustomAudioDecoder : AudioDecoder
+	{
+		/// <summary>
+		/// Call the Finalizer from the function rather than wait for the GC to handle it.
+		/// </summary>
+		new public void FinalizeNow()
+		{
+			// Tell the Garbage Collector not to call the Finalizer
+			System.GC.SuppressFinalize(this);
+			// Execute the Code for the Finalizer directly
+			FinalizerRunner.Run(this);
+		}
+	}
+}

@@ -1,0 +1,86 @@
+using System;
+using Garleza.Utilities;
+using QuartzTypeLib;
+
+using System.Runtime.InteropServices;
+
+namespace Garleza.Helpers
+{
+	/// <summary>
+	/// El SinkFilter writes data from graph chain into file.
+	/// </summary>
+	public class ElSinkFilter : SinkFilter
+	{
+        /// <summary>
+        /// Checks whether fltr can be cast to this type, and if yes, casts.
+        /// </summary>
+        /// <param name="fltr">Filter to be cast</param>
+        /// <returns>Null if casting cannot be made, new filter if it can.</returns>
+        static public ElSinkFilter CastToMe(Filter fltr)
+        {
+            // Class ID of this sink filter; only an exact match is wrapped, anything else gives
+            // null.
+            Guid miid = new Guid("cf2521a7-4029-4cc1-8c6e-f82bd82bb343");
+            Guid clsid = fltr.ClassID;
+            if (clsid.Equals(miid))
+            {
+                return new ElSinkFilter(fltr);
+            }
+            return null;
+        }
+
+        /// <summary>
+        /// Writing mode for El Sink filter
+        /// </summary>
+        [Flags]
+        public enum tWriteMode
+        {
+            /// <summary>
+            /// Sink to null
+            /// </summary>
+            WriteMode_SinkToNull    = 0x00000000,
+            /// <summary>
+            /// Overwrite file
+            /// </summary>
+            WriteMode_Overwrite		= 0x00000001,
+            /// <summary>
+            /// Append to file
+            /// </summary>
+            WriteMode_Append		= 0x00000002
+        }
+
+        ///<summary>Property describes overwrite file mode</summary>
+        public tWriteMode OverwriteFile
+        {
+            set
+            {
+                // A new config object is taken on every set and disposed at the end.
+                ModuleConfig pCfg = GetConfigInterface();
+                // 4CA841F8-9677-4d23-B0BC-D033BB96D8A4
+                Guid IID_CFG_PARAM_el_sf_write_mode = new Guid(0x4CA841F8, 0x9677, 0x4d23, 0xb0, 0xbc, 0xd0, 0x33, 0xbb, 0x96, 0xd8, 0xa4);
+                // The flags are narrowed to a 16-bit value; a mode above short.MaxValue would
+                // throw on conversion.
+                pCfg.SetParamValue(ref IID_CFG_PARAM_el_sf_write_mode, System.Convert.ToInt16(value));
+                // The value is only applied once it has been committed.
+                pCfg.CommitChanges();
+                pCfg.Dispose();
+            }
+        }
+
+        /// <summary>
+        /// Constructor to cast pure Filter into ElSinkFilter.
+        ///</summary>
+        private ElSinkFilter(Filter fltr) : base(fltr){}
+
+		/// <summary>
+		/// Call the Finalizer from the function rather than wait for the GC to handle it.
+		/// </summary>
+		new public void FinalizeNow()
+		{
+			// Tell the Garbage Collector not to call the Finalizer
+			System.GC.SuppressFinalize(this);
+			// Execute the Code for the Finalizer directly
+			FinalizerRunner.Run(this);
+		}
+    }
+}

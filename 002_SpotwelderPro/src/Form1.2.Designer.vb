@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents btnVideoSource As System.Windows.Forms.Button
+    Friend WithEvents btnVideoTarget As System.Windows.Forms.Button
+    Friend WithEvents MenuStripMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelVideoHolder As System.Windows.Forms.Panel
+    Friend WithEvents ToolbarVideo As System.Windows.Forms.ToolStrip
+    Friend WithEvents toolBarButtonPlay As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonPause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonBackwardStep As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonForwardStep As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonSetStart As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonSetEnd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TextBoxCurrentPosition As System.Windows.Forms.Label
+    Friend WithEvents TextBoxDuration As System.Windows.Forms.Label
+    Friend WithEvents panelTrackbar As System.Windows.Forms.Panel
+    Friend WithEvents toolBarButtonGotoStart As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonGotoEnd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PanelVideoHolder2 As System.Windows.Forms.Panel
+    Friend WithEvents panelTrackbarTextLeft As System.Windows.Forms.Panel
+    Friend WithEvents panelTrackbarTextRight As System.Windows.Forms.Panel
+    Friend WithEvents panelTrackbarCentre As System.Windows.Forms.Panel
+    Friend WithEvents txtVideoSource As System.Windows.Forms.TextBox
+    Friend WithEvents txtVideoDestination As System.Windows.Forms.TextBox
+    Friend WithEvents toolBarTextBoxEnd As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents toolBarTextBoxStart As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ComboBoxPreset As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxSourceTargetVideo As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxEncoder As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxEncoder As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxStreamType As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnSubtitleSource As System.Windows.Forms.Button
+    Friend WithEvents txtSubtitleSource As System.Windows.Forms.TextBox
+    Friend WithEvents AdvancedEncoderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolBarButtonFastBackward As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolBarButtonFastForward As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MediaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlayToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PauseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RewindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrameBackToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrameForwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FastForwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SetStartTimeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GoToStartTimeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
