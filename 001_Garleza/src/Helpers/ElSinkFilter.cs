@@ -68,6 +68,41 @@ namespace Garleza.Helpers
         }
 
         /// <summary>
+        /// Class ID of the El Sink filter.
+        /// </summary>
+        private static Guid clsidElSink = new Guid("cf2521a7-4029-4cc1-8c6e-f82bd82bb343");
+
+        /// <summary>
+        /// Gets or sets the name of the file the sink writes.
+        /// </summary>
+        unsafe public string FileName
+        {
+            get { return m_pFilter->GetCurFile(); }
+            set { m_pFilter->SetFileName(value); }
+        }
+
+        /// <summary>
+        /// Loads the sink from its component file.
+        /// </summary>
+        /// <returns>Null where the file is missing or cannot be loaded.</returns>
+        static public ElSinkFilter LoadFromFile(string fileName)
+        {
+            Filter fltr = Filter.LoadFromFile(fileName, ref clsidElSink);
+            if (fltr == null)
+            {
+                return null;
+            }
+            ElSinkFilter sink = new ElSinkFilter(fltr);
+            fltr.Dispose();
+            return sink;
+        }
+
+        /// <summary>
+        /// Creates a new sink from its class ID.
+        /// </summary>
+        public ElSinkFilter() : base(ref clsidElSink){}
+
+        /// <summary>
         /// Constructor to cast pure Filter into ElSinkFilter.
         ///</summary>
         private ElSinkFilter(Filter fltr) : base(fltr){}

@@ -10,6 +10,12 @@ namespace Garleza.Helpers.Decoders
 	public class CustomVideoDecoder : VideoDecoder
 	{
 		/// <summary>
+		/// Creates a new filter from its class ID.
+		/// </summary>
+		/// <param name="filterClsid">GUID of the filter.</param>
+		public CustomVideoDecoder(ref Guid filterClsid) : base(ref filterClsid){}
+
+		/// <summary>
 		/// Call the Finalizer from the function rather than wait for the GC to handle it.
 		/// </summary>
 		new public void FinalizeNow()

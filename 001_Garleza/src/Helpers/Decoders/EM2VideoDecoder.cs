@@ -28,6 +28,11 @@ namespace Garleza.Helpers.Decoders
 		}
 
 		/// <summary>
+		/// Constructor to cast pure Filter into EM2VideoDecoder.
+		/// </summary>
+		private EM2VideoDecoder(Filter fltr) : base(fltr){}
+
+		/// <summary>
 		/// Call the Finalizer from the function rather than wait for the GC to handle it.
 		/// </summary>
 		new public void FinalizeNow()

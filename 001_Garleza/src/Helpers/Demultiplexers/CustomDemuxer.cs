@@ -10,6 +10,12 @@ namespace Garleza.Helpers.Demultiplexers
 	/// </summary>
 	public class CustomDemuxer : Demuxer
 	{
+		/// <summary>
+		/// Creates a new filter from its class ID.
+		/// </summary>
+		/// <param name="filterClsid">GUID of the filter.</param>
+		public CustomDemuxer(ref Guid filterClsid) : base(ref filterClsid){}
+
 		#region Interface Implementations
 
 		/// <summary>

@@ -7,7 +7,21 @@ namespace Garleza.Helpers.Demultiplexers
 	/// </summary>
 	internal class InternalProgram : Program
 	{
+		/// <summary>
+		/// Creates a program of a number with its pins.
+		/// </summary>
+		public InternalProgram(long id, ArrayList pins)
+		{
+			programId = id;
+			pinList = pins;
+		}
+
 		#region Interface Implementations
+
+		/// <summary>
+		/// Gets the program number.
+		/// </summary>
+		public override long Id{get {return programId;}}
 
 		/// <summary>
 		/// Gets list of pin objects.
@@ -21,5 +35,10 @@ namespace Garleza.Helpers.Demultiplexers
 		/// Pins of the demuxer that belong to this program.
 		/// </summary>
 		private ArrayList pinList;
+
+		/// <summary>
+		/// The program number.
+		/// </summary>
+		private long programId;
 	}
 }

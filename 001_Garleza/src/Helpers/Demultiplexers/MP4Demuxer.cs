@@ -35,6 +35,11 @@ namespace Garleza.Helpers.Demultiplexers
 		public override ArrayList ProgramList { get { return null; } }
 
 		/// <summary>
+		/// Constructor to cast pure Filter into MP4Demuxer.
+		/// </summary>
+		private MP4Demuxer(Filter fltr) : base(fltr){}
+
+		/// <summary>
 		/// Call the Finalizer from the function rather than wait for the GC to handle it.
 		/// </summary>
 		new public void FinalizeNow()

@@ -1,6 +1,7 @@
 using System;
 using Garleza.Utilities;
 using QuartzTypeLib;
+using System.Collections;
 namespace Garleza.Helpers.Demultiplexers
 {
 	/// <summary>
@@ -26,6 +27,36 @@ namespace Garleza.Helpers.Demultiplexers
 				return new PullDemuxer(fltr);
 			}
 			return null;
+		}
+
+		/// <summary>
+		/// Constructor to cast pure Filter into PullDemuxer.
+		/// </summary>
+		private PullDemuxer(Filter fltr) : base(fltr){}
+
+		/// <summary>
+		/// Gets list of Programs, contained in a mixed stream: the output pins grouped by their
+		/// program number, in the order the numbers first appear.
+		/// </summary>
+		public override ArrayList ProgramList
+		{
+			get
+			{
+				ArrayList programs = new ArrayList();
+				Hashtable pinsByProgram = new Hashtable();
+				foreach(Pin pin in GetOutputPinList())
+				{
+					long id = pin.ProgramNumber;
+					if(!pinsByProgram.ContainsKey(id))
+					{
+						pinsByProgram[id] = new ArrayList();
+						programs.Add(new InternalProgram(id, pinsByProgram[id] as ArrayList));
+					}
+					(pinsByProgram[id] as ArrayList).Add(new DemuxerOutputPin(pin));
+					pin.Dispose();
+				}
+				return programs;
+			}
 		}
 
 		/// <summary>

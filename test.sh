@@ -1,0 +1,22 @@
+#!/bin/bash
+# Builds everything and runs all tests under Mono, in a virtual X display so that forms can be
+# made; ends with "Tests: N passed, N failed".
+cd "$(dirname "$0")"
+dotnet build SpotwelderPro.sln --disable-build-servers -nologo -v q -clp:ErrorsOnly || exit 1
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+passed=0
+failed=0
+for dll in 001_Garleza/tests/bin/Debug/net48/Garleza.Tests.dll 002_SpotwelderPro/tests/bin/Debug/net48/SpotwelderPro.Tests.dll; do
+	[ -f "$dll" ] || continue
+	xml=$(mktemp)
+	MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none -xml "$xml"
+	summary=$(grep -o '<assembly [^>]*>' "$xml")
+	passed=$((passed + $(echo "$summary" | sed -n 's/.* passed="\([0-9]*\)".*/\1/p')))
+	failed=$((failed + $(echo "$summary" | sed -n 's/.* failed="\([0-9]*\)".*/\1/p')))
+	errors=$(echo "$summary" | sed -n 's/.* errors="\([0-9]*\)".*/\1/p')
+	failed=$((failed + ${errors:-0}))
+	rm -f "$xml"
+done
+echo "Tests: $passed passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$passed" -gt 0 ]
