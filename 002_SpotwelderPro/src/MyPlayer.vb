@@ -150,7 +150,7 @@ Public Class MyPlayer
                 Return
             End Try
         End If
-        playerGraphViewer.Build(Me, hwnd, Garleza.Helpers.GraphViewer.tGraphViewerModes.GVM_GRAPH)
+        playerGraphViewer.Build(Me, hwnd, Garleza.Helpers.GraphViewer.tGraphViewerModes.NoEdit)
         playerGraphViewer.Update()
     End Sub
 

@@ -227,12 +227,7 @@ namespace QuartzTypeLib
 			int inGraph = candidates.Count;
 			foreach(Registry.Template t in Registry.Intermediates)
 			{
-				HostFilter made = t.Make();
-				if(candidates.Exists(f => f.ClassId == made.ClassId) == false)
-				{
-					made.Name = t.Name;
-					candidates.Add(made);
-				}
+				candidates.Add(t.Make());
 			}
 			for(int i = 0; i < candidates.Count; ++i)
 			{

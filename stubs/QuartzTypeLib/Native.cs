@@ -4,6 +4,8 @@
 // it is referenced. They stand in the global namespace, as in the native headers. See Host.cs.
 using System;
 using System.Collections.Generic;
+using System.Drawing;
+using System.Drawing.Imaging;
 using QuartzTypeLib;
 
 /// <summary>Pin direction.</summary>
@@ -243,4 +245,232 @@ public unsafe struct IModuleConfig
 	public int RegisterForNotifies(IModuleCallback callback) { return Host.Register(callback); }
 	/// <summary>Removes a listener.</summary>
 	public int UnregisterFromNotifies(IModuleCallback callback) { return Host.Unregister(callback); }
+}
+
+/// <summary>A video renderer's video properties.</summary>
+public unsafe struct IBasicVideo
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	private VideoRendererFilter Object { get { return (VideoRendererFilter) HostObject.FromHandle(handle); } }
+
+	/// <summary>The renderer's video properties; null for a filter that is no video renderer.</summary>
+	public static IBasicVideo* Query(IBaseFilter* filter)
+	{
+		return HostObject.Ptr<IBasicVideo>(filter->Object as VideoRendererFilter);
+	}
+	/// <summary>Releases a reference.</summary>
+	public int Release() { return Object.Release(); }
+	/// <summary>The native video size.</summary>
+	public Size GetVideoSize() { return Object.VideoSize; }
+	/// <summary>The source rectangle.</summary>
+	public Rectangle GetSourcePosition() { return Object.Source ?? new Rectangle(Point.Empty, Object.VideoSize); }
+	/// <summary>Sets the source rectangle.</summary>
+	public int SetSourcePosition(Rectangle rect) { Object.Source = rect; return 0; }
+	/// <summary>Restores the default source rectangle: the whole picture.</summary>
+	public int SetDefaultSourcePosition() { Object.Source = null; return 0; }
+	/// <summary>Whether the default source rectangle is used.</summary>
+	public bool IsUsingDefaultSource() { return Object.Source == null; }
+	/// <summary>The destination rectangle.</summary>
+	public Rectangle GetDestinationPosition() { return Object.Destination ?? new Rectangle(Point.Empty, Object.Window.ClientSize); }
+	/// <summary>Sets the destination rectangle.</summary>
+	public int SetDestinationPosition(Rectangle rect) { Object.Destination = rect; return 0; }
+	/// <summary>Restores the default destination rectangle: the whole window.</summary>
+	public int SetDefaultDestinationPosition() { Object.Destination = null; return 0; }
+	/// <summary>Whether the default destination rectangle is used.</summary>
+	public bool IsUsingDefaultDestination() { return Object.Destination == null; }
+	/// <summary>Bits per second of the stream: one sample a frame.</summary>
+	public long GetBitRate() { return Object.VideoSize.IsEmpty ? 0 : 8L * FileSourceFilter.SampleSize * 10000000 / FileSourceFilter.SampleTime; }
+	/// <summary>Bit error rate: nothing is lost here.</summary>
+	public long GetBitErrorRate() { return 0; }
+	/// <summary>Average time per frame in seconds, from the stream's frame rate.</summary>
+	public double GetAvgTimePerFrame() { return FileSourceFilter.SampleTime / 10000000.0; }
+	/// <summary>Writes the current picture, a blank frame of the video size, to an image file.</summary>
+	public int SaveCurrentImage(string fileName)
+	{
+		Size size = Object.VideoSize;
+		if(size.IsEmpty)
+		{
+			return ParamTable.E_INVALIDARG;
+		}
+		using(Bitmap frame = new Bitmap(size.Width, size.Height))
+		{
+			frame.Save(fileName, ImageFormat.Bmp);
+		}
+		return 0;
+	}
+	/// <summary>Palette entries (red, green, blue, flags) of a grey ramp of 256 levels.</summary>
+	public byte[][] GetVideoPaletteEntries(long start, long count)
+	{
+		List<byte[]> entries = new List<byte[]>();
+		for(long i = start; i < start + count && i < 256; ++i)
+		{
+			entries.Add(new byte[] {(byte) i, (byte) i, (byte) i, 0});
+		}
+		return entries.ToArray();
+	}
+}
+
+/// <summary>A video renderer's window.</summary>
+public unsafe struct IVideoWindow
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	private VideoRendererFilter Host { get { return (VideoRendererFilter) HostObject.FromHandle(handle); } }
+
+	/// <summary>The renderer's window; null for a filter that is no video renderer.</summary>
+	public static IVideoWindow* Query(IBaseFilter* filter)
+	{
+		return HostObject.Ptr<IVideoWindow>(filter->Object as VideoRendererFilter);
+	}
+	/// <summary>Releases a reference.</summary>
+	public int Release() { return Host.Release(); }
+	/// <summary>Puts the window in its owner's place (IntPtr.Zero takes it out).</summary>
+	public int put_Owner(IntPtr owner) { Host.SetOwner(owner); return 0; }
+	/// <summary>Places the window in its owner.</summary>
+	public int SetWindowPosition(int left, int top, int width, int height)
+	{
+		Host.Window.Bounds = new System.Drawing.Rectangle(left, top, width, height);
+		return 0;
+	}
+}
+
+/// <summary>The graph viewer component.</summary>
+public unsafe struct IElGView
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	private GraphViewerHost Host { get { return (GraphViewerHost) HostObject.FromHandle(handle); } }
+
+	/// <summary>Makes the component by class id; null where it is not registered.</summary>
+	public static IElGView* Create(Guid clsid)
+	{
+		return clsid == GraphViewerHost.ClassId ? HostObject.Ptr<IElGView>(new GraphViewerHost()) : null;
+	}
+	/// <summary>Makes the component from its file; null where the file is missing or cannot load here.</summary>
+	public static IElGView* LoadFromFile(string fileName)
+	{
+		return Registry.IsHostFile(fileName) ? Create(GraphViewerHost.ClassId) : null;
+	}
+	/// <summary>Releases a reference; the last one closes the window.</summary>
+	public int Release()
+	{
+		GraphViewerHost host = Host;
+		int refs = host.Release();
+		if(refs == 0)
+		{
+			host.Close();
+		}
+		return refs;
+	}
+	/// <summary>Shows a graph in a window owned by the given window.</summary>
+	public int Build(IGraphBuilder* graph, IntPtr owner, int mode) { Host.Build(graph->Object, owner, mode); return 0; }
+	/// <summary>Shows the graph as it is now.</summary>
+	public int Update() { Host.Update(); return 0; }
+}
+
+/// <summary>The media index reader of a file.</summary>
+public unsafe struct IMIxReader
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	internal IndexReaderHost Host { get { return (IndexReaderHost) HostObject.FromHandle(handle); } }
+
+	/// <summary>Opens the indexes of a media file; null where the file cannot be read.</summary>
+	public static IMIxReader* Open(string mediaFileName)
+	{
+		try
+		{
+			return HostObject.Ptr<IMIxReader>(new IndexReaderHost(mediaFileName));
+		}
+		catch(Exception)
+		{
+			return null;
+		}
+	}
+	/// <summary>The later version of the interface.</summary>
+	public IMIxReader2* QueryReader2() { return HostObject.Ptr<IMIxReader2>(Host); }
+	/// <summary>Releases a reference.</summary>
+	public int Release() { return Host.Release(); }
+	/// <summary>The media file.</summary>
+	public string GetMediaFileName() { return Host.MediaFileName; }
+	/// <summary>The 4-character code of the media file.</summary>
+	public string GetMediaFileTypeCode() { return Host.TypeCode; }
+	/// <summary>Number of indexes.</summary>
+	public int GetIndexesCount() { return Host.Indexes.Count; }
+	/// <summary>An index, with a new reference; null past the last.</summary>
+	public IMediaIndex* GetMediaIndex(long number)
+	{
+		return number < 0 || number >= Host.Indexes.Count ? null : HostObject.Ptr<IMediaIndex>(Host.Indexes[(int) number]);
+	}
+}
+
+/// <summary>The later version of the media index reader.</summary>
+public unsafe struct IMIxReader2
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	private IndexReaderHost Host { get { return (IndexReaderHost) HostObject.FromHandle(handle); } }
+
+	/// <summary>Releases a reference.</summary>
+	public int Release() { return Host.Release(); }
+	/// <summary>Version of the interface.</summary>
+	public int GetVersion() { return 2; }
+	/// <summary>The file the indexes are read from.</summary>
+	public string GetIndexFileName() { return Host.IndexFileName; }
+	/// <summary>Reads the indexes from another file.</summary>
+	public int SetIndexFileName(string fileName)
+	{
+		try
+		{
+			Host.IndexFileName = fileName;
+			return 0;
+		}
+		catch(Exception)
+		{
+			return ParamTable.E_INVALIDARG;
+		}
+	}
+}
+
+/// <summary>The index of one stream.</summary>
+public unsafe struct IMediaIndex
+{
+	/// <summary>Handle of the object behind the pointer.</summary>
+	private IntPtr handle;
+	/// <summary>The object behind the pointer.</summary>
+	private MediaIndexHost Host { get { return (MediaIndexHost) HostObject.FromHandle(handle); } }
+
+	/// <summary>Releases a reference.</summary>
+	public int Release() { return Host.Release(); }
+	/// <summary>Locks or unlocks the entries.</summary>
+	public int Lock(bool locked) { Host.Locked = locked; return 0; }
+	/// <summary>Version of the interface.</summary>
+	public int GetVersion() { return 1; }
+	/// <summary>4-character code of the index: "MPEG" for an MPEG video stream.</summary>
+	public string GetIndexTypeCode() { return "MPEG"; }
+	/// <summary>Id of the entry structure.</summary>
+	public Guid GetEntryStructGuid() { return MediaIndexHost.EntryStruct; }
+	/// <summary>The stream id: 0xE0, the first MPEG video stream.</summary>
+	public int GetStreamId() { return 0xE0; }
+	/// <summary>The program number: -1, not set for a video stream.</summary>
+	public int GetProgramNumber() { return -1; }
+	/// <summary>The PID: -1, not set for a video stream.</summary>
+	public int GetPID() { return -1; }
+	/// <summary>The substream id: -1, not set for a video stream.</summary>
+	public int GetSubStreamId() { return -1; }
+	/// <summary>Number of entries.</summary>
+	public long GetEntriesCount() { return Host.Entries.Count; }
+	/// <summary>An entry: its byte position and its start code.</summary>
+	public int GetEntry(long number, out long position, out int code)
+	{
+		position = Host.Entries[(int) number].Key;
+		code = Host.Entries[(int) number].Value;
+		return 0;
+	}
 }

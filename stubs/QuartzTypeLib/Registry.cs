@@ -123,23 +123,26 @@ namespace QuartzTypeLib
 			return t == null ? null : t.Make();
 		}
 
+		/// <summary>Whether a file is one of this host's component files (only the stand-in's own assembly is).</summary>
+		public static bool IsHostFile(string fileName)
+		{
+			try
+			{
+				return File.Exists(fileName) && Assembly.LoadFrom(fileName) == typeof(Registry).Assembly;
+			}
+			catch(Exception)
+			{
+				return false;
+			}
+		}
+
 		/// <summary>
 		/// Makes a filter of the class from a component file: null where the file is missing or
 		/// is not a component that this host can load (only the stand-in's own assembly is).
 		/// </summary>
 		public static HostFilter LoadFromFile(string fileName, Guid clsid)
 		{
-			try
-			{
-				if(File.Exists(fileName) && Assembly.LoadFrom(fileName) == typeof(Registry).Assembly)
-				{
-					return Create(clsid);
-				}
-			}
-			catch(Exception)
-			{
-			}
-			return null;
+			return IsHostFile(fileName) ? Create(clsid) : null;
 		}
 	}
 }

@@ -34,6 +34,32 @@ namespace Garleza.Helpers
 		}
 
         /// <summary>
+        /// Checks whether fltr is a video renderer (the Video Renderer or the Video Mixing
+        /// Renderer 9), and if yes, casts.
+        /// </summary>
+        /// <param name="fltr">Filter to be cast</param>
+        /// <returns>Null if casting cannot be made, new filter if it can.</returns>
+        static public VideoRendererFilter CastToMe(Filter fltr)
+        {
+            Guid videoRenderer = new Guid("70e102b0-5556-11ce-97c0-00aa0055595a");
+            Guid vmr9 = new Guid("6bc1cffa-8fc1-4261-ac22-cfb4cc38db50");
+            Guid clsid = fltr.ClassID;
+            if (clsid.Equals(videoRenderer) || clsid.Equals(vmr9))
+            {
+                return new VideoRendererFilter(fltr);
+            }
+            return null;
+        }
+
+        /// <summary>
+        /// Gets the video properties of the renderer.
+        /// </summary>
+        unsafe public BasicVideo GetBasicVideo()
+        {
+            return new InternalBasicVideo(IBasicVideo.Query(m_pFilter));
+        }
+
+        /// <summary>
         /// Private constructors: instances only come from factory members of this class.
         /// </summary>
         private VideoRendererFilter(Filter fltr) : base(fltr)

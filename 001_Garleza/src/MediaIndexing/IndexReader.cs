@@ -25,6 +25,16 @@ namespace Garleza.MediaIndexing
 		private FileIndexReader indexReader;
 
 		/// <summary>
+		/// Opens the indexes of a media file.
+		/// </summary>
+		/// <param name="mediaFileName">Media file</param>
+		/// <exception cref="FileNotFoundException">The file cannot be read.</exception>
+		public IndexReader(string mediaFileName)
+		{
+			indexReader = new InternalFileIndexReader(mediaFileName);
+		}
+
+		/// <summary>
 		/// Virtual so that subclasses can release more of their own and then call this one.
 		/// </summary>
 		public virtual void Dispose()

@@ -16,6 +16,18 @@ namespace Garleza.Player
 	public class Channel : Component
 	{
 		/// <summary>
+		/// Creates a channel of a graph with empty lists; the caller adds its connections.
+		/// </summary>
+		public Channel(Graph graph)
+		{
+			filterGraph = graph;
+			pinList = new ArrayList();
+			connectionList = new ArrayList();
+			playerViewList = new ArrayList();
+			playerAudioList = new ArrayList();
+		}
+
+		/// <summary>
 		/// Gets index of the connection, which serves the given player view
 		/// </summary>
 		public int GetConnectionIndexByPlayerViewNumber(int playerViewNumber)
