@@ -10,7 +10,9 @@ failed=0
 for dll in 001_Garleza/tests/bin/Debug/net48/Garleza.Tests.dll 002_SpotwelderPro/tests/bin/Debug/net48/SpotwelderPro.Tests.dll; do
 	[ -f "$dll" ] || continue
 	xml=$(mktemp)
-	MONO_IOMAP=all xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none -xml "$xml"
+	# The runner runs from the tests' folder, so the program finds its components folder there.
+	cp "$(dirname "$runner")"/* "$(dirname "$dll")"/
+	MONO_IOMAP=all xvfb-run -a mono "$(dirname "$dll")/xunit.console.exe" "$dll" -noshadow -parallel none -xml "$xml"
 	summary=$(grep -o '<assembly [^>]*>' "$xml")
 	passed=$((passed + $(echo "$summary" | sed -n 's/.* passed="\([0-9]*\)".*/\1/p')))
 	failed=$((failed + $(echo "$summary" | sed -n 's/.* failed="\([0-9]*\)".*/\1/p')))

@@ -100,7 +100,7 @@ Partial Public Class Form1
 #Region " Encoding filters "
 
     Private Sub EncoderSettings(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdvanced.Click, AdvancedEncoderToolStripMenuItem.Click
-        If EncoderFilterType = VEncoderType.veAVC Then
+        If EncoderFilterType = VEncoderType.AVCEncoder Then
             ' Moving to the first preset raises ComboBoxPresetChanged, which pushes that preset to
             ' the encoder before its values are read. Nothing fires if index 0 is already
             ' selected.
@@ -116,7 +116,7 @@ Partial Public Class Form1
             frmAVC.Dispose()
             ' The disposed dialog is dropped here so it is not shown again.
             frmAVC = Nothing
-        ElseIf EncoderFilterType = VEncoderType.veMPEG2 Then
+        ElseIf EncoderFilterType = VEncoderType.MPEG2Encoder Then
             ComboBoxPreset.SelectedIndex = 0
 
             GetMPEGParams(True)
@@ -135,13 +135,13 @@ Partial Public Class Form1
         ' cleared before the dialog opens.
         GlobalAppVariables.doNotSetAudio = True
         Select Case My.Settings.AudioEncoderType
-            Case Is = AudioEncoderType.TYPE_AAC
+            Case Is = GlobalAppVariables.AEncoderType.AACEncoder
                 frmAudio.optAudioEncoderAAC.Checked = True
-            Case Is = AudioEncoderType.TYPE_AC3
+            Case Is = GlobalAppVariables.AEncoderType.AC3Encoder
                 frmAudio.optAudioEncoderAC3.Checked = True
-            Case Is = AudioEncoderType.TYPE_MP3
+            Case Is = GlobalAppVariables.AEncoderType.LameMP3Encoder
                 frmAudio.optAudioEncoderLameMP3.Checked = True
-            Case Is = AudioEncoderType.TYPE_INTEL
+            Case Is = GlobalAppVariables.AEncoderType.MPEGEncoder
                 frmAudio.optAudioEncoderMPEG.Checked = True
         End Select
         GlobalAppVariables.doNotSetAudio = False
@@ -186,21 +186,18 @@ Partial Public Class Form1
     End Sub
 
     Private Sub H264AVCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        EncoderFilterTypeChanged(VEncoderType.veAVC)
+        EncoderFilterTypeChanged(VEncoderType.AVCEncoder)
     End Sub
 
     Private Sub MPEG2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        EncoderFilterTypeChanged(VEncoderType.veMPEG2)
+        EncoderFilterTypeChanged(VEncoderType.MPEG2Encoder)
     End Sub
 
     ''' <summary>
     ''' Parameter ids for the encoder settings that have a combo list or are used outside
     ''' GetAVCParams.
     ''' </summary>
-    Dim clsidProfile, clsidPreset, clsidLevel, clsidBitrateMode, _
-            clsidPictureMode, clsidAVGBitrate, clsidRDMetric, _
-            clsidMCMinBlockSize, clsidDeblockMode, clsidPulldown, _
-            clsidFieldOrder As Guid
+    Dim clsidProfile As Guid
 
     ''' <summary>
     ''' The order matters. The notifier is detached from the current module, the type is switched,
@@ -279,6 +276,8 @@ Partial Public Class Form1
     'stream type changed
     Private Sub ComboBoxStreamType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxStreamType.SelectedIndexChanged
         Dim i As Integer = ComboBoxStreamType.SelectedIndex
+        ' The graph is built and the settings are saved with this stream type.
+        StreamType = i
 
         ' Index 0 never reaches SetStreamType.
         If i > 0 Then

@@ -73,6 +73,26 @@ Public Class MyEncoder
 
 #Region "user's private procedures"
 
+    ''''Filter files are looked for in the components folder; splitters and class ids are set here
+    Public Sub New()
+        FilterPath = Application.StartupPath & "\components\"
+        splitters = New ArrayList
+        splitters.Add(New FilterInfo(New Guid("9A79C4D0-84CC-46f3-824C-BC5793D5596C"), "MP4 Demultiplexer", FilterPath & "mp4demux.ax"))
+        splitters.Add(New FilterInfo(New Guid("136dcbf5-3874-4b70-ae3e-15997d6334f7"), "Pull Demultiplexer", FilterPath & "pulldemux.ax"))
+        clsidMEDIATYPE_Video = New Guid("73646976-0000-0010-8000-00aa00389b71")
+        clsidMEDIATYPE_Audio = New Guid("73647561-0000-0010-8000-00aa00389b71")
+        clsidAACAudioEncoder = New Guid("0A7B5A5A-F491-4F16-BE1D-800B861483C9")
+        clsidAC3AudioEncoder = New Guid("F023CDC3-B3B4-4DE2-B3A6-74A4A8B3BCCB")
+        clsidMPEGAudioEncoder = New Guid("4002A848-665A-43CF-87DE-4C837124A89E")
+        clsidLameMP3AudioEncoder = New Guid("ED73C8D1-4110-4847-9CDA-206B97271185")
+        clsidMPEGMultiplexer = New Guid("33750BFD-8865-47F9-A6E8-9B4D24487025")
+        clsidVobSub = New Guid("96514562-C60B-4E10-9ED6-112E1EAF4CA8")
+        clsidVobSubFileSource = New Guid("4A3C3D8C-7137-442E-B382-F8CC297FBE82")
+        clsidStreamType = New Guid("DF2E8444-F1FC-4E42-8345-D07925407B18")
+        clsidMuxerInitialShift = New Guid("5C518636-B66C-458B-8BAD-5B3D68EE26A4")
+        clsidVobSubColorSpace = New Guid("A73AB934-FCD8-4D1A-BC54-9EF040DE92CF")
+    End Sub
+
     'Hardcode for garleza filters
     Private Sub AddGarlezaVideoAudioDecoders()
         'Add AVC Decoder for preview

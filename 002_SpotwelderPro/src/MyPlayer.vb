@@ -29,6 +29,12 @@ Public Class MyPlayer
     ''' Positions are in 100-nanosecond units, so one second is 10,000,000.
     ''' </summary>
     Const ONE_SEC As Integer = 10000000
+
+    ''''Filter files are looked for in the components folder
+    Public Sub New()
+        FilterPath = Application.StartupPath & "\components\"
+        clsidVobSubAutoloader = New Guid("4A8F6296-2C1A-4E65-829A-7738867DE135")
+    End Sub
     ''''Renders source file
     Public Overrides Sub RenderFile(ByVal fileName As String)
         Dim vobSubAutoloader As Garleza.Utilities.Filter

@@ -1,0 +1,65 @@
+Imports SpotwelderPro
+
+''' <summary>
+''' Start-up (P1), About (P15) and Exit (P17).
+''' </summary>
+Public Class StartTests
+
+    ''''The settings of the program
+    Friend Shared ReadOnly Property Settings() As SpotwelderPro.My.MySettings
+        Get
+            Return SpotwelderPro.My.MySettings.Default
+        End Get
+    End Property
+
+    ''''Lines of the graph viewer window that Form1 owns
+    Friend Shared Function ViewerLines(ByVal main As Form) As String()
+        Dim viewer As Form = main.OwnedForms.Last()
+        Return CType(viewer.Controls(0), ListBox).Items.Cast(Of String)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub StartSelectsSavedEncoderAndStreamType()
+        Settings.EncoderType = 1
+        Settings.StreamType = 2
+        Dim main As New Form1
+        main.Show()
+
+        Assert.Equal(1, main.ComboBoxEncoder.SelectedIndex)
+        Assert.Equal(2, main.ComboBoxStreamType.SelectedIndex)
+        Assert.Equal("Status: Stopped", main.labelStatus.Text)
+        Assert.NotNull(main.toolBarButtonPlay.Image)
+        main.ShowEncoderGraph()
+        Assert.Contains("Garleza MPEG-2 Video Encoder", ViewerLines(main))
+        main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StartGoesOnWithoutLogFile()
+        File.Delete(GlobalAppVariables.logFileName)
+        Dim main As New Form1
+        main.Show()
+        Assert.True(main.Visible)
+        main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AboutListsComponents()
+        Dim box As New About
+        box.Show()
+        Assert.Contains("quartztypelib.dll", box.lvInfo.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+        box.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExitSavesChangedSetting()
+        Settings.StreamType = 1
+        Dim main As New Form1
+        main.Show()
+        main.ComboBoxStreamType.SelectedIndex = 2
+        main.ExitToolStripMenuItem.PerformClick()
+
+        Settings.Reload()
+        Assert.Equal(2, Settings.StreamType)
+    End Sub
+End Class
