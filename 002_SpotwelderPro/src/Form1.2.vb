@@ -234,7 +234,7 @@ Partial Public Class Form1
 
         'open subtitle file
         If Len(txtSubtitleSource.Text) > 0 Then
-            If Not SourcesAreEqual(fileName, txtSubtitleSource.Text) Then
+            If Not SourcesAreEqual(IO.Path.ChangeExtension(fileName, IO.Path.GetExtension(txtSubtitleSource.Text)), txtSubtitleSource.Text) Then
                 CopySubtitleFileToVideoFolder(fileName)
             End If
             subtitleAttached = True

@@ -491,12 +491,12 @@ Module Utils
                         End If
                     Loop
                     SubList.Add(New clsSubtitleTemplate)
-                    SubList(HalfList).Number = HalfList + 1
-                    SubList(HalfList).TimeIn = UnformatCues(SubripMSToFrames(Spl(0), FrameLength))
-                    SubList(HalfList).TimeOut = UnformatCues(SubripMSToFrames(Spl(1), FrameLength))
-                    SubList(HalfList).Text = szText
-                    SubList(HalfList).HAlign = HAlign
-                    SubList(HalfList).VAlign = VAlign
+                    SubList(SubList.Count - 1).Number = HalfList + 1
+                    SubList(SubList.Count - 1).TimeIn = UnformatCues(SubripMSToFrames(Spl(0), FrameLength))
+                    SubList(SubList.Count - 1).TimeOut = UnformatCues(SubripMSToFrames(Spl(1), FrameLength))
+                    SubList(SubList.Count - 1).Text = szText
+                    SubList(SubList.Count - 1).HAlign = HAlign
+                    SubList(SubList.Count - 1).VAlign = VAlign
                     szText = ""
                 End If
             Next

@@ -31,7 +31,7 @@ Public Class StartTests
         Assert.NotNull(main.toolBarButtonPlay.Image)
         main.ShowEncoderGraph()
         Assert.Contains("Garleza MPEG-2 Video Encoder", ViewerLines(main))
-        main.Close()
+        SourcesTests.Finish(main)
     End Sub
 
     <Fact>
@@ -40,7 +40,7 @@ Public Class StartTests
         Dim main As New Form1
         main.Show()
         Assert.True(main.Visible)
-        main.Close()
+        SourcesTests.Finish(main)
     End Sub
 
     <Fact>
@@ -58,6 +58,7 @@ Public Class StartTests
         main.Show()
         main.ComboBoxStreamType.SelectedIndex = 2
         main.ExitToolStripMenuItem.PerformClick()
+        Application.DoEvents()
 
         Settings.Reload()
         Assert.Equal(2, Settings.StreamType)

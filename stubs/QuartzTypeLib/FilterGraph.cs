@@ -218,12 +218,14 @@ namespace QuartzTypeLib
 		}
 
 		/// <summary>
-		/// Links the output to a free input of each candidate filter in turn (the graph's, then
-		/// the registry's) until the rest of the path succeeds; each failed try is undone.
+		/// Links the output to a free input of each candidate filter in turn (the graph's, the
+		/// most recently added first, then the registry's) until the rest of the path succeeds;
+		/// each failed try is undone.
 		/// </summary>
 		private bool TryThrough(HostPin output, int depth, HostFilter target, Func<HostFilter, bool> rest)
 		{
 			List<HostFilter> candidates = Filters.FindAll(f => f != output.Filter && f != target);
+			candidates.Reverse();
 			int inGraph = candidates.Count;
 			foreach(Registry.Template t in Registry.Intermediates)
 			{

@@ -8,7 +8,8 @@ namespace Garleza.Player
 {
 	/// <summary>
 	/// PlayerView is the control that holds a player's video window: it owns the window of the
-	/// player's video renderer and keeps it filling the control.
+	/// player's video renderer and keeps it filling the control. Any graph with a video renderer
+	/// (an encoder graph's preview) can be shown the same way.
 	/// </summary>
 	public class PlayerView : Panel
 	{
@@ -21,7 +22,7 @@ namespace Garleza.Player
 		/// Creates the view of a player: the first video renderer of its graph whose input is
 		/// connected shows its window here.
 		/// </summary>
-		unsafe public PlayerView(GenericPlayer player)
+		unsafe public PlayerView(Graph player)
 		{
 			ArrayList filters = new ArrayList();
 			player.GetFilterList(filters);
