@@ -236,6 +236,105 @@ Partial Public Class Form1
 
 #End Region
 
+#Region " Transport and encoding points "
+
+    Private Sub PlayClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonPlay.Click, PlayToolStripMenuItem.Click
+        If player Is Nothing Then Exit Sub
+        extendedState = tExtendedGraphState.None
+        player.Play()
+    End Sub
+
+    Private Sub PauseClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonPause.Click, PauseToolStripMenuItem.Click
+        If player Is Nothing Then Exit Sub
+        extendedState = tExtendedGraphState.None
+        player.Pause()
+    End Sub
+
+    Private Sub FrameBackClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonBackwardStep.Click, FrameBackToolStripMenuItem.Click
+        StepFrames(-1)
+    End Sub
+
+    Private Sub FrameForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonForwardStep.Click, FrameForwardToolStripMenuItem.Click
+        StepFrames(1)
+    End Sub
+
+    ''''Pauses the player and moves it by a number of frames
+    Private Sub StepFrames(ByVal frames As Integer)
+        If player Is Nothing Then Exit Sub
+        extendedState = tExtendedGraphState.None
+        player.Pause()
+        player.Position = player.StepFunction(frames, False)
+    End Sub
+
+    Private Sub RewindClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonFastBackward.Click, RewindToolStripMenuItem.Click
+        SwitchExtendedState(tExtendedGraphState.FastBackward)
+    End Sub
+
+    Private Sub FastForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonFastForward.Click, FastForwardToolStripMenuItem.Click
+        SwitchExtendedState(tExtendedGraphState.FastForward)
+    End Sub
+
+    ''''A fast move starts with the player paused (Timer1 moves it); a second press ends it
+    Private Sub SwitchExtendedState(ByVal state As tExtendedGraphState)
+        If player Is Nothing Then Exit Sub
+        If extendedState = state Then
+            extendedState = tExtendedGraphState.None
+        Else
+            player.Pause()
+            extendedState = state
+        End If
+    End Sub
+
+    Private Sub SetStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonSetStart.Click, SetStartTimeToolStripMenuItem.Click
+        If player Is Nothing = False Then toolBarTextBoxStart.Text = MediaPositionToTime(player.Position)
+    End Sub
+
+    Private Sub SetEndClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonSetEnd.Click, SetStopTimeToolStripMenuItem.Click
+        If player Is Nothing = False Then toolBarTextBoxEnd.Text = MediaPositionToTime(player.Position)
+    End Sub
+
+    Private Sub GotoStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonGotoStart.Click, GoToStartTimeToolStripMenuItem.Click
+        If player Is Nothing = False Then player.Position = TimeToMediaPosition(toolBarTextBoxStart.Text)
+    End Sub
+
+    Private Sub GotoEndClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonGotoEnd.Click, GoToStopTimeToolStripMenuItem.Click
+        If player Is Nothing = False Then player.Position = TimeToMediaPosition(toolBarTextBoxEnd.Text)
+    End Sub
+
+    Private Sub ClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolBarButtonClear.Click, ClearStartAndStopTimesToolStripMenuItem.Click
+        toolBarTextBoxStart.Text = MediaPositionToTime(0)
+        toolBarTextBoxEnd.Text = MediaPositionToTime(streamDuration)
+    End Sub
+
+    ''''Moves the player in a fast move, and makes the position label and the track bar follow it
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        If player Is Nothing Then Exit Sub
+        If extendedState <> tExtendedGraphState.None Then
+            Dim direction As Integer = If(extendedState = tExtendedGraphState.FastForward, 1, -1)
+            Dim position As Long = player.StepFunction(direction * REWIND_SPEED, False)
+            player.Position = position
+            ''''The move ends at the start or the end
+            If position = 0 Or position = player.Duration Then extendedState = tExtendedGraphState.None
+        End If
+        TextBoxCurrentPosition.Text = MediaPositionToTime(player.Position)
+        If trackBarMousePressed = False And player.Duration > 0 Then
+            TrackBar.Maximum = 1000
+            TrackBar.Value = CInt(Math.Min(1000, player.Position * 1000 \ player.Duration))
+        End If
+    End Sub
+
+    Private Sub TrackBar_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TrackBar.MouseDown
+        trackBarMousePressed = True
+    End Sub
+
+    ''''Letting the track bar go seeks the player to it
+    Private Sub TrackBar_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TrackBar.MouseUp
+        trackBarMousePressed = False
+        If player Is Nothing = False Then player.Position = TrackBar.Value * player.Duration \ TrackBar.Maximum
+    End Sub
+
+#End Region
+
     Private Sub CreateComboBoxItemsList(ByVal paramId As Guid, ByVal combo As ComboBox)
     End Sub
 
