@@ -154,7 +154,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ShowGraphClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowGraphClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EncoderGraphToolStripMenuItem.Click
         ShowEncoderGraph()
     End Sub
 
@@ -164,7 +164,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub PreviewGraphViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PreviewGraphViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlayerGraphToolStripMenuItem.Click
         ShowPlayerGraph()
     End Sub
 

@@ -877,8 +877,8 @@ Public Class MyEncoder
             videoEncoderModuleConfig.SetParamValue(clsIdActivateParam, Nothing)
 
 
-            ' On an already built graph, the new encoder is relinked between colorSpaceConverter2
-            ' and infTeeFilter, and the preview is rebuilt. Connection results are not checked.
+            ' On an already built graph, the new encoder is relinked between infTeeFilter and
+            ' MuxerFilter, and the preview is rebuilt. Connection results are not checked.
             If GraphIsBuilt Then
                 Dim tempList As New ArrayList
                 If Not SubtitleFilter Is Nothing And Not infTeeFilter Is Nothing Then
@@ -888,16 +888,16 @@ Public Class MyEncoder
                         VideoDecoderFilter = Nothing
                     End If
 
-                    '*** color space converter connected to encoder
+                    '*** infinite tee connected to encoder, encoder to muxer
                     Connection.CreateNewConnection(Me,
-                                                   colorSpaceConverter2,
+                                                   infTeeFilter,
                                                    tempList,
                                                    VideoEncoderFilter,
                                                    Nothing, False)
                     Connection.CreateNewConnection(Me,
                                        VideoEncoderFilter,
                                        tempList,
-                                       infTeeFilter,
+                                       MuxerFilter,
                                        Nothing, False)
 
                     Preview(Value)
