@@ -117,6 +117,7 @@ Public Class EncoderSettingsTests
         Dim main As Form1 = Opened(SourcesTests.Video())
         Dim choose As Action(Of Form) = Sub(dialog As Form)
                                             CType(dialog, frmAudio).optAudioEncoderAC3.Checked = True
+                                            CType(dialog, frmAudio).btnAudioEncoderProperties.PerformClick()
                                             CType(dialog, frmAudio).btnOK.PerformClick()
                                         End Sub
         Using answers As New DialogAnswers(choose)
@@ -124,6 +125,7 @@ Public Class EncoderSettingsTests
         End Using
 
         Assert.Equal(1, StartTests.Settings.AudioEncoderType)
+        Assert.Contains("AC3 Audio Encoder", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Text))
         main.ShowEncoderGraph()
         Assert.Contains("AC3 Audio Encoder", StartTests.ViewerLines(main))
         Assert.DoesNotContain("AAC Audio Encoder", StartTests.ViewerLines(main))
