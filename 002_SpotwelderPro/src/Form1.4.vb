@@ -93,6 +93,8 @@ Partial Public Class Form1
         panelPlayer.Controls.Add(PlayerView)
         PanelVideoHolder2.Controls.Add(panelPlayer)
 
+        ''''Timer1 shows the position in thousandths of the duration
+        TrackBar.Maximum = 1000
         SetPlayerControlsEnabled(True)
         If autorun Then
             player.Play()
@@ -332,8 +334,7 @@ Partial Public Class Form1
         End If
         TextBoxCurrentPosition.Text = MediaPositionToTime(player.Position)
         If trackBarMousePressed = False And player.Duration > 0 Then
-            TrackBar.Maximum = 1000
-            TrackBar.Value = CInt(Math.Min(1000, player.Position * 1000 \ player.Duration))
+            TrackBar.Value = CInt(Math.Min(TrackBar.Maximum, player.Position * TrackBar.Maximum \ player.Duration))
         End If
     End Sub
 

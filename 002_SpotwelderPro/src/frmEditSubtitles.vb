@@ -25,10 +25,9 @@ Public Class frmEditSubtitles
         btnCancel.Text = "Cancel"
         btnCancel.SetBounds(426, 366, 86, 26)
         btnCancel.DialogResult = Windows.Forms.DialogResult.Cancel
-        For Each button As Button In New Button() {btnGoto, btnOK, btnCancel}
-            button.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
-        Next
         btnGoto.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
+        btnOK.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
+        btnCancel.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
         Controls.AddRange(New Control() {txtSubtitles, btnGoto, btnOK, btnCancel})
         CancelButton = btnCancel
     End Sub

@@ -342,7 +342,7 @@ namespace QuartzTypeLib
 		{
 			get
 			{
-				long unused = CurrentPosition;
+				Advance();
 				return complete;
 			}
 		}
@@ -379,23 +379,7 @@ namespace QuartzTypeLib
 		/// <summary>The position; with a clock it moves with time and rate, between 0 and the stop position.</summary>
 		public long CurrentPosition
 		{
-			get
-			{
-				if(!clock.IsRunning)
-				{
-					return basePosition;
-				}
-				long p = basePosition + (long) (clock.Elapsed.Ticks * rate);
-				long stop = StopPosition;
-				if(p >= stop || p <= 0 && rate < 0)
-				{
-					p = Math.Max(0, Math.Min(p, stop));
-					basePosition = p;
-					clock.Reset();
-					complete = true;
-				}
-				return p;
-			}
+			get { return Advance(); }
 			set
 			{
 				basePosition = Math.Max(0, Math.Min(value, Duration));
@@ -404,6 +388,28 @@ namespace QuartzTypeLib
 					clock.Restart();
 				}
 			}
+		}
+
+		/// <summary>
+		/// The position now: with a running clock it moves with time and rate; reaching the stop
+		/// position (or 0 backwards) stops the clock there and completes the graph.
+		/// </summary>
+		private long Advance()
+		{
+			if(!clock.IsRunning)
+			{
+				return basePosition;
+			}
+			long p = basePosition + (long) (clock.Elapsed.Ticks * rate);
+			long stop = StopPosition;
+			if(p >= stop || p <= 0 && rate < 0)
+			{
+				p = Math.Max(0, Math.Min(p, stop));
+				basePosition = p;
+				clock.Reset();
+				complete = true;
+			}
+			return p;
 		}
 
 		/// <summary>The rate; a change keeps the position.</summary>

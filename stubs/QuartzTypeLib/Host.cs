@@ -271,11 +271,16 @@ namespace QuartzTypeLib
 		/// <summary>The graph stops.</summary>
 		public virtual void Deactivate() {}
 
+		/// <summary>Whether pins of that direction grow.</summary>
+		private bool Grows(PIN_DIRECTION direction)
+		{
+			return direction == PIN_DIRECTION.PINDIR_INPUT ? GrowsInputs : GrowsOutputs;
+		}
+
 		/// <summary>A pin of this filter was linked; growing filters add a free pin.</summary>
 		public void Linked(HostPin pin)
 		{
-			bool grows = pin.Direction == PIN_DIRECTION.PINDIR_INPUT ? GrowsInputs : GrowsOutputs;
-			if(grows && PinsOf(pin.Direction).TrueForAll(p => p.Peer != null))
+			if(Grows(pin.Direction) && PinsOf(pin.Direction).TrueForAll(p => p.Peer != null))
 			{
 				Pin(pin.Direction, (pin.Direction == PIN_DIRECTION.PINDIR_INPUT ? "Input " : "Output ")
 					+ (PinsOf(pin.Direction).Count + 1), 0, pin.Types);
@@ -285,8 +290,7 @@ namespace QuartzTypeLib
 		/// <summary>A pin of this filter was unlinked; growing filters keep a single free pin.</summary>
 		public void Unlinked(HostPin pin)
 		{
-			bool grows = pin.Direction == PIN_DIRECTION.PINDIR_INPUT ? GrowsInputs : GrowsOutputs;
-			if(grows && PinsOf(pin.Direction).FindAll(p => p.Peer == null).Count > 1)
+			if(Grows(pin.Direction) && PinsOf(pin.Direction).FindAll(p => p.Peer == null).Count > 1)
 			{
 				Pins.Remove(pin);
 			}

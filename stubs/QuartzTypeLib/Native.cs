@@ -32,28 +32,26 @@ public unsafe struct IGraphBuilder
 	/// <summary>Handle of the object behind the pointer.</summary>
 	private IntPtr handle;
 	/// <summary>The object behind the pointer.</summary>
-	private FilterGraph Host { get { return (FilterGraph) HostObject.FromHandle(handle); } }
-	/// <summary>The object behind the pointer.</summary>
-	public FilterGraph Object { get { return Host; } }
+	public FilterGraph Object { get { return (FilterGraph) HostObject.FromHandle(handle); } }
 
 	/// <summary>Creates a graph manager.</summary>
 	public static IGraphBuilder* Create() { return HostObject.Ptr<IGraphBuilder>(new FilterGraph()); }
 	/// <summary>Adds a reference.</summary>
-	public void AddRef() { Host.AddRef(); }
+	public void AddRef() { Object.AddRef(); }
 	/// <summary>Releases a reference.</summary>
-	public int Release() { return Host.Release(); }
+	public int Release() { return Object.Release(); }
 	/// <summary>Adds a filter under a name.</summary>
-	public int AddFilter(IBaseFilter* filter, string name) { return Host.AddFilter(filter->Object, name); }
+	public int AddFilter(IBaseFilter* filter, string name) { return Object.AddFilter(filter->Object, name); }
 	/// <summary>Removes a filter.</summary>
-	public int RemoveFilter(IBaseFilter* filter) { return Host.RemoveFilter(filter->Object); }
+	public int RemoveFilter(IBaseFilter* filter) { return Object.RemoveFilter(filter->Object); }
 	/// <summary>Number of filters.</summary>
-	public int FilterCount() { return Host.Filters.Count; }
+	public int FilterCount() { return Object.Filters.Count; }
 	/// <summary>A filter, with a new reference.</summary>
-	public IBaseFilter* GetFilter(int i) { return HostObject.Ptr<IBaseFilter>(Host.Filters[i]); }
+	public IBaseFilter* GetFilter(int i) { return HostObject.Ptr<IBaseFilter>(Object.Filters[i]); }
 	/// <summary>The filter of a name.</summary>
 	public int FindFilterByName(string name, out IBaseFilter* filter)
 	{
-		filter = HostObject.Ptr<IBaseFilter>(Host.Find(name));
+		filter = HostObject.Ptr<IBaseFilter>(Object.Find(name));
 		return filter == null ? ParamTable.E_INVALIDARG : 0;
 	}
 	/// <summary>Adds a file source for a file.</summary>
@@ -62,7 +60,7 @@ public unsafe struct IGraphBuilder
 		filter = null;
 		try
 		{
-			filter = HostObject.Ptr<IBaseFilter>(Host.AddSourceFilter(fileName, name));
+			filter = HostObject.Ptr<IBaseFilter>(Object.AddSourceFilter(fileName, name));
 			return 0;
 		}
 		catch(Exception)
@@ -78,26 +76,26 @@ public unsafe struct IGraphBuilder
 		{
 			mt = *type;
 		}
-		return Host.ConnectDirect(output->Object, input->Object, mt) ? 0 : ParamTable.E_INVALIDARG;
+		return Object.ConnectDirect(output->Object, input->Object, mt) ? 0 : ParamTable.E_INVALIDARG;
 	}
 	/// <summary>Links two pins, through other filters where needed.</summary>
-	public int Connect(IPin* output, IPin* input) { return Host.Connect(output->Object, input->Object) ? 0 : ParamTable.E_INVALIDARG; }
+	public int Connect(IPin* output, IPin* input) { return Object.Connect(output->Object, input->Object) ? 0 : ParamTable.E_INVALIDARG; }
 	/// <summary>Renders an output pin.</summary>
-	public int Render(IPin* output) { return Host.Render(output->Object) ? 0 : ParamTable.E_INVALIDARG; }
+	public int Render(IPin* output) { return Object.Render(output->Object) ? 0 : ParamTable.E_INVALIDARG; }
 	/// <summary>Unlinks a pin from its peer.</summary>
-	public int Disconnect(IPin* pin) { return Host.Disconnect(pin->Object); }
+	public int Disconnect(IPin* pin) { return Object.Disconnect(pin->Object); }
 	/// <summary>The media control automation interface.</summary>
-	public IMediaControl MediaControl { get { return Host; } }
+	public IMediaControl MediaControl { get { return Object; } }
 	/// <summary>Uses the reference clock, or none.</summary>
-	public int SetSyncSource(bool useClock) { Host.SetSyncSource(useClock); return 0; }
+	public int SetSyncSource(bool useClock) { Object.SetSyncSource(useClock); return 0; }
 	/// <summary>Whether the graph completed (evCode 1, EC_COMPLETE).</summary>
 	public int WaitForCompletion(int msTimeout, out int evCode)
 	{
-		evCode = Host.IsComplete ? 1 : 0;
+		evCode = Object.IsComplete ? 1 : 0;
 		return evCode == 1 ? 0 : 1;
 	}
 	/// <summary>The graph's seeking interface.</summary>
-	public IMediaSeeking* QueryMediaSeeking() { return HostObject.Ptr<IMediaSeeking>(Host); }
+	public IMediaSeeking* QueryMediaSeeking() { return HostObject.Ptr<IMediaSeeking>(Object); }
 }
 
 /// <summary>Seeking in a graph.</summary>

@@ -29,8 +29,8 @@ namespace Garleza.Player
 			foreach(Filter filter in filters)
 			{
 				IVideoWindow* pWindow = IVideoWindow.Query(filter.m_pFilter);
-				if(pWindow != null && m_pVideoWindow == null && filter.GetInputPinList().Count > 0
-					&& (filter.GetInputPinList()[0] as Pin).IsConnected)
+				ArrayList inputs = filter.GetInputPinList();
+				if(pWindow != null && m_pVideoWindow == null && inputs.Count > 0 && (inputs[0] as Pin).IsConnected)
 				{
 					m_pVideoWindow = pWindow;
 				}
