@@ -82,7 +82,18 @@ namespace Garleza.Tests
 			Assert.Equal(20, index.GetEntry(2).Position);
 			Assert.Equal(IndexEntryType.Picture, index.GetEntry(2).Type);
 			Assert.Equal(IndexEntryType.GroupOfPictures, index.GetEntry(1).Type);
+			Assert.Throws<FileNotFoundException>(() => reader.IndexFileName = file + ".missing");
+			Assert.Equal(file, reader.IndexFileName);
+			Assert.Equal(1, reader.IndexesCount);
 			reader.Dispose();
+		}
+
+		[Fact]
+		public void ReaderOfMissingFileLeavesNothingToFinalize()
+		{
+			Assert.Throws<FileNotFoundException>(() => new IndexReader(Path.Combine(Path.GetTempPath(), "missing.mpg")));
+			GC.Collect();
+			GC.WaitForPendingFinalizers();
 		}
 
 		[Fact]

@@ -25,7 +25,7 @@ Public Class frmOptions
         Text = "Options"
         ClientSize = New Size(360, 330)
         FormBorderStyle = Windows.Forms.FormBorderStyle.FixedDialog
-        Dim table As New TableLayoutPanel With {.Dock = DockStyle.Top, .Height = 290, .ColumnCount = 2, .Padding = New Padding(8)}
+        Dim table As New TableLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True, .ColumnCount = 2, .Padding = New Padding(8)}
         Dim rows() As Object = {"Subtitle alignment:", cboAlignment, "Vertical alignment:", cboVerticalAlignment, _
                                 "Subtitle font:", btnFont, "Border:", numBorder, "Shadow:", numShadow, "Blur:", numBlur, _
                                 "Frame rate:", cboFrameRate, "Text encoding:", cboTextEncoding, "Muxer time shift:", numMuxerTimeShift}

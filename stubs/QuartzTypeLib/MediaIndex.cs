@@ -32,13 +32,13 @@ namespace QuartzTypeLib
 			get { return indexFileName; }
 			set
 			{
+				byte[] data = File.ReadAllBytes(value);
 				indexFileName = value;
 				if(Indexes.Exists(i => i.Locked))
 				{
 					return;
 				}
 				Indexes.Clear();
-				byte[] data = File.ReadAllBytes(value);
 				MediaIndexHost video = new MediaIndexHost();
 				for(int i = 0; i + 3 < data.Length; ++i)
 				{

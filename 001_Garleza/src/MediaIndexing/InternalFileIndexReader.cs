@@ -34,6 +34,8 @@ namespace Garleza.MediaIndexing
 			m_pMIxReader = IMIxReader.Open(mediaFileName);
 			if(m_pMIxReader == null)
 			{
+				// Nothing was opened, so the finalizer has nothing to release.
+				System.GC.SuppressFinalize(this);
 				throw new System.IO.FileNotFoundException("Cannot read the media file.", mediaFileName);
 			}
 			m_pMIxReader2 = m_pMIxReader->QueryReader2();
