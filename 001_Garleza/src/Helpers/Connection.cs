@@ -433,7 +433,7 @@ namespace Garleza.Helpers
 			// separately, because a link has two sides.
 			if(connectedPin1 != null)
 			{
-				if(connectedPin1.GetConnectedPin() != null)
+				if(connectedPin1.IsConnected)
 				{
 					graphBuilder.Disconnect(connectedPin1);
 				}
@@ -441,7 +441,7 @@ namespace Garleza.Helpers
 
 			if(connectedPin2 != null)
 			{
-				if(connectedPin2.GetConnectedPin() != null)
+				if(connectedPin2.IsConnected)
 				{
 					graphBuilder.Disconnect(connectedPin2);
 				}
@@ -580,10 +580,12 @@ namespace Garleza.Helpers
 						// been collected.
 						if(p2i != null && pTmp != null && p2i == pTmp)
 						{
+							p2.Dispose();
 							break;
 						}
 
 						Filter flt = p2.GetOwnerFilter();
+						p2.Dispose();
 
 						if(flt == null)
 						{
