@@ -79,12 +79,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' A missing log file makes FileInfo.Length throw. That error, like a failed delete, is
-    ''' swallowed. Length is in bytes.
+    ''' swallowed. Length is in bytes, so the log is deleted once it passes 10 MB.
     ''' </summary>
     Private Sub CheckLogFileSize()
         Try
             Dim logFileInfo As New IO.FileInfo(logFileName)
-            If (logFileInfo.Length > 10) Then
+            If (logFileInfo.Length > 10 * 1024 * 1024) Then
                 Try
                     ' Delete log file if it is too large
                     IO.File.Delete(logFileName)
@@ -225,7 +225,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' A chosen subtitle is copied beside the video unless SourcesAreEqual returns True, and it
-    ''' counts as attached even when that copy fails and returns "". With no subtitle chosen, only a
+    ''' counts as attached unless that copy fails and returns "". With no subtitle chosen, only a
     ''' matching .srt already in the video folder counts.
     ''' </summary>
     Private Function OpenSourceVideo(ByVal fileName As String, Optional ByVal Autorun As Boolean = False) As Boolean
@@ -234,10 +234,10 @@ Partial Public Class Form1
 
         'open subtitle file
         If Len(txtSubtitleSource.Text) > 0 Then
-            If Not SourcesAreEqual(IO.Path.ChangeExtension(fileName, IO.Path.GetExtension(txtSubtitleSource.Text)), txtSubtitleSource.Text) Then
-                CopySubtitleFileToVideoFolder(fileName)
-            End If
             subtitleAttached = True
+            If Not SourcesAreEqual(IO.Path.ChangeExtension(fileName, IO.Path.GetExtension(txtSubtitleSource.Text)), txtSubtitleSource.Text) Then
+                subtitleAttached = CopySubtitleFileToVideoFolder(fileName) <> ""
+            End If
         Else
 
             ' look into video folder and find the subtitle file
@@ -291,7 +291,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The target keeps the subtitle's extension but takes the video's folder and base name. For
     ''' example, C:\v\clip.avi with D:\s\x.srt gives C:\v\clip.srt. An existing file there is
-    ''' overwritten, and any failure returns "".
+    ''' overwritten, and any failure is shown and returns "".
     ''' </summary>
     Private Function CopySubtitleFileToVideoFolder(ByVal file As String) As String
 
@@ -310,12 +310,12 @@ Partial Public Class Form1
             subtitleFileName, _
         True)
             ' This is reached only after a successful copy. If the copy throws, the subtitle
-            ' filter stays disconnected.
+            ' filter stays disconnected until OpenSourceVideo rebuilds the graph.
             encoderGraph.ConnectSubtitleFilter(True)
             Return subtitleFileName
 
         Catch exp As Exception
-
+            MsgBox(exp.Message, MsgBoxStyle.Critical)
             Return ""
 
         End Try

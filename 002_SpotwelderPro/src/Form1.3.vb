@@ -55,10 +55,10 @@ Partial Public Class Form1
                 Exit Sub
             End If
         Catch ex As Exception
-            ' After an error the method does not stop. The box still gets the path and the source
-            ' is reopened.
+            ' After an error the box keeps its path and the source is not reopened.
             MsgBox(ex.Message, MsgBoxStyle.Critical)
             ShowEncoderGraph()
+            Exit Sub
         End Try
 
         txtSubtitleSource.Text = output
@@ -339,9 +339,10 @@ Partial Public Class Form1
         frmAVC.comboBoxPulldown.SelectedIndex = CInt(obj)
         paramId = New Guid("D0A6450B-BE88-414a-ACA0-28C843589334")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        Dim useSAR As Boolean = CBool(obj)
         ' When the flag is False the two text boxes show the PAR pair. Otherwise they show the SAR
         ' pair from different parameter ids.
-        If CBool(obj) = False Then
+        If useSAR = False Then
             frmAVC.optPAR.Checked = True
             paramId = New Guid("ED88E800-1062-4632-8487-6D0E412801AB")
             obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
@@ -358,7 +359,7 @@ Partial Public Class Form1
             obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
             frmAVC.textBoxAR2.Text = obj.ToString()
         End If
-        frmAVC.optPAR.Checked = CBool(obj)
+        frmAVC.optPAR.Checked = Not useSAR
         paramId = New Guid("537D1A22-84F8-4687-83B7-C34227A69771")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
         frmAVC.checkBoxARAuto.Checked = CBool(obj)

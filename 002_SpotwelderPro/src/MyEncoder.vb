@@ -88,6 +88,7 @@ Public Class MyEncoder
         clsidMPEGMultiplexer = New Guid("33750BFD-8865-47F9-A6E8-9B4D24487025")
         clsidVobSub = New Guid("96514562-C60B-4E10-9ED6-112E1EAF4CA8")
         clsidVobSubFileSource = New Guid("4A3C3D8C-7137-442E-B382-F8CC297FBE82")
+        clsidVobSubAutoloader = New Guid("4A8F6296-2C1A-4E65-829A-7738867DE135")
         clsidStreamType = New Guid("DF2E8444-F1FC-4E42-8345-D07925407B18")
         clsidMuxerInitialShift = New Guid("5C518636-B66C-458B-8BAD-5B3D68EE26A4")
         clsidVobSubColorSpace = New Guid("A73AB934-FCD8-4D1A-BC54-9EF040DE92CF")
@@ -386,7 +387,7 @@ Public Class MyEncoder
 
             Me.RemoveFilter(SubtitleFilter)
 
-            SubtitleFilter = New Filter(clsidVobSubFileSource)
+            SubtitleFilter = New Filter(clsidVobSubAutoloader)
             Me.AddFilter(SubtitleFilter, "Subtitle filter (autoloader)")
             videoList.Add(SubtitleFilter)
 
@@ -412,14 +413,14 @@ Public Class MyEncoder
 
     ''' <summary>
     ''' This reconnects between SubtitleInputFilter and SubtitleOutputFilter, so
-    ''' DisconnectSubtitleFilter or GetSubtitleInputOutputFilters must have set them first. Both
-    ''' branches create the same filter class. Only the display name differs.
+    ''' DisconnectSubtitleFilter or GetSubtitleInputOutputFilters must have set them first. With
+    ''' UseAutoloader the autoloader takes the subtitle filter's place.
     ''' </summary>
     Public Function ConnectSubtitleFilter(ByVal UseAutoloader As Boolean) As Boolean
         Dim tempList As New ArrayList
         Dim filterName As String
         If UseAutoloader = True Then
-            SubtitleFilter = New Filter(clsidVobSub)
+            SubtitleFilter = New Filter(clsidVobSubAutoloader)
             filterName = ("Subtitle filter (autoloader)")
         Else
             SubtitleFilter = New Filter(clsidVobSub)
@@ -447,28 +448,28 @@ Public Class MyEncoder
 
         For Each subtitleInputPin As Pin In SubtitleFilter.GetInputPinList()
             If subtitleInputPin.IsConnected Then
-                SubtitleInputFilter = subtitleInputPin.GetOwnerFilter()
+                SubtitleInputFilter = subtitleInputPin.GetConnectedPin.GetOwnerFilter()
             End If
         Next
 
         For Each subtitleOutputPin As Pin In SubtitleFilter.GetOutputPinList()
             If subtitleOutputPin.IsConnected Then
-                SubtitleOutputFilter = subtitleOutputPin.GetOwnerFilter()
+                SubtitleOutputFilter = subtitleOutputPin.GetConnectedPin.GetOwnerFilter()
             End If
         Next
 
     End Sub
 
     ''' <summary>
-    ''' The owners of the connected pins are recorded before unlinking. If several pins are
-    ''' connected, the last one recorded wins.
+    ''' The filters on the other side of its connected pins are recorded before unlinking. If
+    ''' several pins are connected, the last one recorded wins.
     ''' </summary>
     Public Sub DisconnectSubtitleFilter()
         If SubtitleFilter Is Nothing Then Exit Sub
 
         For Each subtitleInputPin As Pin In SubtitleFilter.GetInputPinList()
             If subtitleInputPin.IsConnected Then
-                SubtitleInputFilter = subtitleInputPin.GetOwnerFilter()
+                SubtitleInputFilter = subtitleInputPin.GetConnectedPin.GetOwnerFilter()
                 Disconnect(subtitleInputPin)
             End If
 
@@ -476,7 +477,7 @@ Public Class MyEncoder
 
         For Each subtitleOutputPin As Pin In SubtitleFilter.GetOutputPinList()
             If subtitleOutputPin.IsConnected Then
-                SubtitleOutputFilter = subtitleOutputPin.GetOwnerFilter
+                SubtitleOutputFilter = subtitleOutputPin.GetConnectedPin.GetOwnerFilter
                 Disconnect(subtitleOutputPin)
             End If
 
@@ -494,6 +495,7 @@ Public Class MyEncoder
             Dim cfg As ModuleConfig = MuxerFilter.GetConfigInterface
             cfg.SetParamValue(clsidStreamType, streamType)
             cfg.CommitChanges()
+            cfg.Dispose()
         End If
     End Sub
 
@@ -550,10 +552,10 @@ Public Class MyEncoder
 
                 cMSColorSpaceClsId = clsidVobSubColorSpace
 
-                colorSpaceConverter2 = New Filter(cMSColorSpaceClsId)
-                Me.AddFilter(colorSpaceConverter2, "Raw Video Converter")
+                colorSpaceConverter = New Filter(cMSColorSpaceClsId)
+                Me.AddFilter(colorSpaceConverter, "Raw Video Converter")
 
-                videoList.Add(colorSpaceConverter2)
+                videoList.Add(colorSpaceConverter)
 
                 ' Adding the preview video renderer
                 If VideoRendererFilter Is Nothing Then
@@ -611,9 +613,11 @@ Public Class MyEncoder
                     sourcePin = CType(audioSourceDemuxer.GetOutputPinList.Item(i), Pin)
                     Dim pinMT As MediaType = CType(sourcePin.GetMediaTypeList.Item(0), MediaType)
                     If pinMT.MajorType.Equals(clsidMEDIATYPE_Audio) Then
-                        connectedFilter = sourcePin.GetConnectedPin.GetOwnerFilter
-                        Me.RemoveFilter(connectedFilter)
-                        connectedFilter.Dispose()
+                        If sourcePin.IsConnected Then
+                            connectedFilter = sourcePin.GetConnectedPin.GetOwnerFilter
+                            Me.RemoveFilter(connectedFilter)
+                            connectedFilter.Dispose()
+                        End If
                         Exit For
                     End If
                 Next
@@ -804,7 +808,7 @@ Public Class MyEncoder
 
     ' shows "audio encoder" property page
     Public Sub ShowAudioEncoderPropertyPage(ByVal parentForm As Form)
-        Dim hwnd As IntPtr
+        Dim hwnd As IntPtr = parentForm.Handle
         If Not AudioEncoderFilter Is Nothing Then
             AudioEncoderFilter.ShowPropPage(hwnd, AudioEncoderFilter.Name)
         End If

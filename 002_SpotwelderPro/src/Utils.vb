@@ -62,7 +62,7 @@ Module Utils
         ' This branch runs only for exactly this frame length (29.97 fps). It adds back the
         ' dropped frame numbers: 18 per full 17982-frame ten-minute block, and 2 per minute past
         ' the first in the block.
-        If FrameLengthInSeconds = (2 / 59.94) Then
+        If FrameLengthInSeconds = CSng(2 / 59.94) Then
             frames_min = TotalFrames \ 17982
             frames_10min = TotalFrames Mod 17982
             ' (frames_10min - 2) \ 1798 truncates toward zero, so the first 1800 frames of a block
@@ -230,9 +230,10 @@ Module Utils
         Return szOut
     End Function
     Function SubripMSToFrames(ByVal Cue As String, ByVal OneFrame As Single) As String
-        ' Cue is HH:MM:SS,mmm. Milliseconds are divided by the frame length in milliseconds.
-        ' Example at 25 fps: ",520" gives 520/40 = 13, so the result is 00:00:01:13.
-        Return Left(Cue, 8) + ":" + Format(Val(Right(Cue, 3)) / OneFrame, "00")
+        ' Cue is HH:MM:SS,mmm. Milliseconds are divided by the frame length in milliseconds, and
+        ' only whole frames count. Example at 25 fps: ",520" gives 520/40 = 13, so the result is
+        ' 00:00:01:13; ",980" gives 24.
+        Return Left(Cue, 8) + ":" + Format(Int(Val(Right(Cue, 3)) / OneFrame), "00")
     End Function
 
     Function TimeToSubripMS(ByVal Cue As String, ByVal OneFrame As Single) As String
@@ -418,7 +419,7 @@ Module Utils
         End Select
         Try
 
-            ReadFile = System.IO.File.ReadAllText(InFile, Text.Encoding.Default)
+            ReadFile = System.IO.File.ReadAllText(InFile, Encoder)
             ' Cues are blocks separated by a blank CRLF line. Files with bare LF line endings come
             ' through as a single block.
             ReadList = Split(ReadFile, vbCrLf & vbCrLf)
@@ -479,13 +480,13 @@ Module Utils
                         End Select
                     End If
                     Do
-                        ' Each pass keeps only the text after the first closing brace. An unclosed
-                        ' brace ends the loop and leaves the text as it is.
+                        ' Each pass cuts the first brace tag out of the text. An unclosed brace ends
+                        ' the loop and leaves the text as it is.
                         HostChar = InStr(szText, "{")
                         If HostChar > 0 Then
                             iStop = InStr(HostChar + 1, szText, "}")
                             If iStop = 0 Then Exit Do
-                            szText = Right(szText, Len(szText) - iStop)
+                            szText = Left(szText, HostChar - 1) & Right(szText, Len(szText) - iStop)
                         Else
                             Exit Do
                         End If

@@ -22,7 +22,7 @@ Public Class EncoderSettingsTests
     End Function
 
     ''''The main window's encoder graph
-    Private Shared Function EncoderOf(ByVal main As Form1) As MyEncoder
+    Friend Shared Function EncoderOf(ByVal main As Form1) As MyEncoder
         Return CType(GetType(Form1).GetProperty("encoderGraph", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), MyEncoder)
     End Function
 
@@ -69,9 +69,12 @@ Public Class EncoderSettingsTests
     Public Sub AvcSettingsApplyReadBackAndDefaultRestores()
         StartTests.Settings.EncoderType = 0
         Dim main As Form1 = Opened(SourcesTests.Video())
+        EncoderOf(main).VideoEncoderMC.SetParamValue(New Guid("D0A6450B-BE88-414a-ACA0-28C843589334"), True)
         Dim applied, restored As Decimal
+        Dim sampleAspect As Boolean
         Dim settings As Action(Of Form) = Sub(dialog As Form)
                                               Dim avc As frmAVC = CType(dialog, frmAVC)
+                                              sampleAspect = avc.optSAR.Checked
                                               avc.numericGOPMax.Value = 100
                                               avc.btnApply.PerformClick()
                                               applied = CDec(Param(EncoderOf(main).VideoEncoderMC, GopMax))
@@ -82,6 +85,7 @@ Public Class EncoderSettingsTests
         Using answers As New DialogAnswers(settings)
             main.btnAdvanced.PerformClick()
         End Using
+        Assert.True(sampleAspect)
         Assert.Equal(100D, applied)
         Assert.Equal(250D, restored)
         SourcesTests.Finish(main)

@@ -97,6 +97,24 @@ Public Class SourcesTests
     End Sub
 
     <Fact>
+    Public Sub SubtitledSourceEncodesAfterSubtitleFilterIsRelinked()
+        Dim file As String = Video()
+        Dim target As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mpg")
+        Dim main As Form1 = Opened(file)
+        Using answers As New DialogAnswers(Srt("1" & vbCrLf & "00:00:00,000 --> 00:00:00,200" & vbCrLf & "Hello"), target)
+            main.btnSubtitleSource.PerformClick()
+            main.btnVideoTarget.PerformClick()
+        End Using
+
+        Dim encoder As MyEncoder = EncoderSettingsTests.EncoderOf(main)
+        encoder.DisconnectSubtitleFilter()
+        Assert.True(encoder.ConnectSubtitleFilter(True))
+        main.btnEncode.PerformClick()
+        Assert.Equal(IO.File.ReadAllBytes(file), IO.File.ReadAllBytes(target))
+        Finish(main)
+    End Sub
+
+    <Fact>
     Public Sub EditedCueReachesSubtitleFile()
         Dim file As String = Video()
         Dim main As Form1 = Opened(file)
@@ -174,6 +192,7 @@ Public Class SourcesTests
         Assert.Equal(37230450000L, main.TimeToMediaPosition("01:02:03.045"))
         Assert.Equal("01:02:03.045", main.MediaPositionToTime(37230450000L))
         Assert.Equal("00:00:00.400", main.MediaPositionToTime(main.TimeToMediaPosition("00:00:00.400")))
+        Assert.Equal("00:10:00:00", Utils.FramesToSMPTE(17982, CSng(1 / 29.97)))
     End Sub
 
     <Fact>
@@ -191,5 +210,23 @@ Public Class SourcesTests
         Assert.Contains("}Top", cues(0))
         Assert.Contains("{\an8 ", cues(1))
         Assert.Contains("}Still top", cues(1))
+    End Sub
+
+    <Fact>
+    Public Sub SrtRewriteReadsChosenEncodingCutsOnlyTagsAndStaysInSecond()
+        StartTests.Settings.TextEncoding = 1
+        Try
+            Dim input As String = Path.GetTempFileName()
+            IO.File.WriteAllBytes(input, Text.Encoding.Unicode.GetBytes("1" & vbCrLf & "00:00:01,000 --> 00:00:01,980" & vbCrLf & "Hello {\i1}world"))
+            Dim output As String = Path.GetTempFileName()
+
+            Assert.True(Utils.LoadSaveSRTFile(input, output))
+
+            Dim written As String = IO.File.ReadAllText(output, Text.Encoding.Unicode)
+            Assert.Contains("00:00:01,000 --> 00:00:01,960", written)
+            Assert.Contains("}Hello world", written)
+        Finally
+            StartTests.Settings.TextEncoding = 0
+        End Try
     End Sub
 End Class

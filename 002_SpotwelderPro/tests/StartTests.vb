@@ -35,9 +35,15 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub StartGoesOnWithoutLogFile()
-        File.Delete(GlobalAppVariables.logFileName)
+    Public Sub StartKeepsSmallLogAndGoesOnWithoutOne()
+        File.WriteAllText(GlobalAppVariables.logFileName, "An earlier run" & vbCrLf)
         Dim main As New Form1
+        main.Show()
+        Assert.StartsWith("An earlier run", File.ReadAllText(GlobalAppVariables.logFileName))
+        SourcesTests.Finish(main)
+
+        File.Delete(GlobalAppVariables.logFileName)
+        main = New Form1
         main.Show()
         Assert.True(main.Visible)
         SourcesTests.Finish(main)
