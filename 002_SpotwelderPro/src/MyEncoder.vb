@@ -87,7 +87,6 @@ Public Class MyEncoder
         clsidLameMP3AudioEncoder = New Guid("ED73C8D1-4110-4847-9CDA-206B97271185")
         clsidMPEGMultiplexer = New Guid("33750BFD-8865-47F9-A6E8-9B4D24487025")
         clsidVobSub = New Guid("96514562-C60B-4E10-9ED6-112E1EAF4CA8")
-        clsidVobSubFileSource = New Guid("4A3C3D8C-7137-442E-B382-F8CC297FBE82")
         clsidVobSubAutoloader = New Guid("4A8F6296-2C1A-4E65-829A-7738867DE135")
         clsidStreamType = New Guid("DF2E8444-F1FC-4E42-8345-D07925407B18")
         clsidMuxerInitialShift = New Guid("5C518636-B66C-458B-8BAD-5B3D68EE26A4")

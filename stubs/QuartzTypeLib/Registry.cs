@@ -75,7 +75,6 @@ namespace QuartzTypeLib
 			Add("ED73C8D1-4110-4847-9CDA-206B97271185", "Lame MP3 Audio Encoder", false, () => Encoder(pcm, MediaTypes.Of(MediaTypes.Audio, MediaTypes.Mp3)));
 			Add("96514562-C60B-4E10-9ED6-112E1EAF4CA8", "Subtitle Filter", false, () => new HostFilter().In(raw).Out(raw));
 			Add("4A8F6296-2C1A-4E65-829A-7738867DE135", "Subtitle Filter (auto-loading)", false, () => new HostFilter().In(raw).Out(raw));
-			Add("4A3C3D8C-7137-442E-B382-F8CC297FBE82", "Subtitle File Source", false, () => new HostFilter().Out(stream));
 			Add("A73AB934-FCD8-4D1A-BC54-9EF040DE92CF", "Raw Video Converter", true, () => new HostFilter().In(raw).Out(raw));
 		}
 
