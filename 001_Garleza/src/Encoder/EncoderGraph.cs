@@ -34,7 +34,7 @@ namespace Garleza.Encoder
 		/// </summary>
 		unsafe public void Start()
 		{
-			op_MediaControl(this).Run();
+			GetMediaControl(this).Run();
 			int evCode;
 			if(m_pGraph->WaitForCompletion(0, out evCode) == 0 && EncodeComplete != null)
 			{
@@ -47,7 +47,7 @@ namespace Garleza.Encoder
 		/// </summary>
 		public void Stop()
 		{
-			op_MediaControl(this).Stop();
+			GetMediaControl(this).Stop();
 		}
 
 		/// <summary>

@@ -93,18 +93,13 @@ namespace Garleza.Player
         public void Destroy()
         {
             // Before deleting graph, we have to stop it
-            QuartzTypeLib.IMediaControl mediaControl = Graph.op_MediaControl(filterGraph);
-            // The graph must be stopped before filters are removed from it.
-            mediaControl.Stop();
+            Graph.GetMediaControl(filterGraph).Stop();
 
-            // Now wait for graph to stop
-            while ((int)filterGraph.GetGraphState(1000) != (int)QuartzTypeLib.FilterState.State_Stopped)
+            // Now wait for graph to stop. The loop spins with no sleep; each GetGraphState call
+            // can wait up to 1000 ms and it never gives up.
+            while (filterGraph.GetGraphState(1000) != FilterState.State_Stopped)
             {
             }
-
-			// The loop spins with no sleep; each GetGraphState call can wait up to 1000 ms and it
-			// never gives up.
-			int j;
 
 			// Now destroy the graph
 			for(int i=0 ; i<connectionList.Count ; ++i)
@@ -114,7 +109,7 @@ namespace Garleza.Player
 				// walking connected pins.
 				ArrayList list = con.IntermediateFilterList;
 
-				for(j=0 ; j<list.Count ; ++j)
+				for(int j=0 ; j<list.Count ; ++j)
 				{
 					Filter flt = list[j] as Filter;
 					filterGraph.RemoveFilter(flt);

@@ -46,7 +46,7 @@ namespace Garleza.Player
 		/// </summary>
 		public void Play()
 		{
-			op_MediaControl(this).Run();
+			GetMediaControl(this).Run();
 		}
 
 		/// <summary>
@@ -54,7 +54,7 @@ namespace Garleza.Player
 		/// </summary>
 		public void Pause()
 		{
-			op_MediaControl(this).Pause();
+			GetMediaControl(this).Pause();
 		}
 
 		/// <summary>
@@ -62,7 +62,7 @@ namespace Garleza.Player
 		/// </summary>
 		public void Stop()
 		{
-			op_MediaControl(this).Stop();
+			GetMediaControl(this).Stop();
 		}
 
 		/// <summary>

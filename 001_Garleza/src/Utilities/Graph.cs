@@ -172,7 +172,7 @@ namespace Garleza.Utilities
 		/// <summary>
 		/// Gets the media control interface of a graph.
 		/// </summary>
-		unsafe public static IMediaControl op_MediaControl(Graph graph)
+		unsafe public static IMediaControl GetMediaControl(Graph graph)
 		{
 			return graph.m_pGraph->MediaControl;
 		}
@@ -182,7 +182,7 @@ namespace Garleza.Utilities
 		/// </summary>
 		public virtual void ResetGraph()
 		{
-			op_MediaControl(this).Stop();
+			GetMediaControl(this).Stop();
 			ArrayList list = new ArrayList();
 			GetFilterList(list);
 			foreach(Filter filter in list)
