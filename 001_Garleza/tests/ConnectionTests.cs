@@ -9,7 +9,7 @@ using Xunit;
 
 namespace Garleza.Tests
 {
-	/// <summary>Connecting filters (L1) and typed filters (L5).</summary>
+	/// <summary>Connecting filters and typed filters.</summary>
 	public class ConnectionTests
 	{
 		/// <summary>Class ids of the host's filters.</summary>

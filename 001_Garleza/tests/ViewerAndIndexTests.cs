@@ -12,7 +12,7 @@ using Xunit;
 
 namespace Garleza.Tests
 {
-	/// <summary>Renderer video properties (L3), media indexes (L4), graph viewer (L6), channels (L2).</summary>
+	/// <summary>Renderer video properties, media indexes, graph viewer, channels.</summary>
 	public class ViewerAndIndexTests
 	{
 		static Guid Tee = ConnectionTests.InfTee, Vmr9 = ConnectionTests.Vmr9,

@@ -550,23 +550,23 @@ namespace Garleza.Helpers
 		{
 			get
 			{
-				Pin connectedPin1TMP;
+				Pin currentPin;
 				ArrayList list = new ArrayList();
 
-				Pin scrPin = connectedPin1;
+				Pin srcPin = connectedPin1;
 				Pin dstPin = connectedPin2;
-				bool bImedFunc;
+				bool bLeadsToSink;
 
 				// Empty unless a link is known with both end pins resolved.
-				if(connected && scrPin != null && dstPin != null)
+				if(connected && srcPin != null && dstPin != null)
 				{
-					connectedPin1TMP = scrPin;
+					currentPin = srcPin;
 
 					// Walks downstream one filter at a time and collects owners until it reaches
 					// the sink pin.
-					while(connectedPin1TMP.IsConnected)
+					while(currentPin.IsConnected)
 					{
-						Pin p2 = connectedPin1TMP.GetConnectedPin();
+						Pin p2 = currentPin.GetConnectedPin();
 
 						if(p2 == null)
 						{
@@ -594,7 +594,7 @@ namespace Garleza.Helpers
 
 						list.Add(flt);
 
-						connectedPin1TMP = null;
+						currentPin = null;
 						ArrayList tmpList = flt.GetOutputPinList();
 						for(int i=0; i<tmpList.Count; ++i)
 						{
@@ -602,21 +602,21 @@ namespace Garleza.Helpers
 
 							// InternalIsConnected overwrites both end-pin fields, so they are
 							// restored after each check.
-							bImedFunc = InternalIsConnected(p, connectedPin2);
+							bLeadsToSink = InternalIsConnected(p, connectedPin2);
 
-							connectedPin1 = scrPin;
+							connectedPin1 = srcPin;
 							connectedPin2 = dstPin;
 
-							if(bImedFunc)
+							if(bLeadsToSink)
 							{
-								connectedPin1TMP = p;
+								currentPin = p;
 								break;
 							}
 						}
 
 						// No output of this filter leads on to the sink, so the walk ends with the
 						// filters found so far.
-						if(connectedPin1TMP == null)
+						if(currentPin == null)
 						{
 							break;
 						}

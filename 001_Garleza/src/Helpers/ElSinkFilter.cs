@@ -18,11 +18,9 @@ namespace Garleza.Helpers
         /// <returns>Null if casting cannot be made, new filter if it can.</returns>
         static public ElSinkFilter CastToMe(Filter fltr)
         {
-            // Class ID of this sink filter; only an exact match is wrapped, anything else gives
-            // null.
-            Guid miid = new Guid("cf2521a7-4029-4cc1-8c6e-f82bd82bb343");
+            // Only an exact match of the sink's class ID is wrapped, anything else gives null.
             Guid clsid = fltr.ClassID;
-            if (clsid.Equals(miid))
+            if (clsid.Equals(clsidElSink))
             {
                 return new ElSinkFilter(fltr);
             }

@@ -137,13 +137,9 @@ namespace Garleza.MediaIndexing
 		///<summary>Returns an IMediaIndex interface of index object.</summary>
 		unsafe public override IMediaIndex* GetIMediaIndex()
 		{
-			// This inner block is already unsafe by the method modifier and adds nothing.
-			unsafe
-			{
-				// Returns the stored pointer as it is, with no AddRef, so the caller must not
-				// release it.
-				return m_pMediaIndex;
-			}
+			// Returns the stored pointer as it is, with no AddRef, so the caller must not
+			// release it.
+			return m_pMediaIndex;
 		}
 
 

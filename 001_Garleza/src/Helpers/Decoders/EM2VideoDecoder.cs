@@ -17,9 +17,9 @@ namespace Garleza.Helpers.Decoders
 		static public EM2VideoDecoder CastToMe(Filter fltr)
 		{
 			// Class ID of this decoder; only a filter with this exact ID is wrapped.
-			Guid miid = new Guid("BC4EB321-771F-4e9f-AF67-37C631ECA106");
+			Guid clsidEM2VideoDecoder = new Guid("BC4EB321-771F-4e9f-AF67-37C631ECA106");
 			Guid clsid = fltr.ClassID;
-			if(clsid.Equals(miid))
+			if(clsid.Equals(clsidEM2VideoDecoder))
 			{
 				// A new wrapper around the same filter; the passed filter stays with the caller.
 				return new EM2VideoDecoder(fltr);

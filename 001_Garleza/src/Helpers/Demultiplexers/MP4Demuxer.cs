@@ -18,9 +18,9 @@ namespace Garleza.Helpers.Demultiplexers
 		static public MP4Demuxer CastToMe(Filter fltr)
 		{
 			// Class ID that identifies this demuxer; a filter of any other class gives null.
-			Guid miid = new Guid("9A79C4D0-84CC-46f3-824C-BC5793D5596C");
+			Guid clsidMP4Demuxer = new Guid("9A79C4D0-84CC-46f3-824C-BC5793D5596C");
 			Guid clsid = fltr.ClassID;
-			if(clsid.Equals(miid))
+			if(clsid.Equals(clsidMP4Demuxer))
 			{
 				// The caller owns both the passed filter and the new wrapper.
 				return new MP4Demuxer(fltr);

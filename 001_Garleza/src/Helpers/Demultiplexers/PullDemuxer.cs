@@ -18,9 +18,9 @@ namespace Garleza.Helpers.Demultiplexers
 		{
 			// Class ID checked against the filter; only an exact match is wrapped, any other
 			// filter returns null.
-			Guid miid = new Guid("136dcbf5-3874-4b70-ae3e-15997d6334f7");
+			Guid clsidPullDemuxer = new Guid("136dcbf5-3874-4b70-ae3e-15997d6334f7");
 			Guid clsid = fltr.ClassID;
-			if(clsid.Equals(miid))
+			if(clsid.Equals(clsidPullDemuxer))
 			{
 				// Wraps the same filter again with the demuxer type; the new wrapper has its own
 				// lifetime.
