@@ -2,23 +2,9 @@ Imports System.Management
 Imports System.IO
 Imports System.IO.Ports
 
-Imports BDLib
-Imports Classes
-Imports DirectShowLib
 
-Imports Garleza.AVED
-Imports Garleza.ContentDetector
-Imports Garleza.Demuxers
 Imports Garleza.Encoder
-Imports Garleza.MediaDetector
-Imports Garleza.MediaFile
-Imports Garleza.Muxers
-Imports Garleza.MultiStream
-Imports Garleza.Playback
-Imports Garleza.SourceDetector
 Imports Garleza.Utilities
-Imports MediaInfoNET
-Imports CDerasms
 
 
 Partial Public Class Form1

@@ -7,8 +7,6 @@ Imports System.Runtime.InteropServices
 
 Imports Garleza.Player
 Imports Garleza.Utilities
-Imports Garleza.MediaFilters
-Imports Garleza.StreamAnalyzer
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -5,7 +5,6 @@ Imports Garleza.Utilities
 Imports Garleza.Helpers
 Imports Garleza.Player
 Imports System.Runtime.InteropServices
-Imports Garleza.MPEG
 Imports System.IO
 
 Public Class MyPlayer
