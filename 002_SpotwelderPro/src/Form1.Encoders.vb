@@ -313,15 +313,12 @@ Partial Public Class Form1
         paramId = New Guid("8c50ac28-942c-4454-a746-83dbe7a9395c")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
         frmAVC.numericSliceCount.Value = CInt(obj)
-        paramId = New Guid("75D6CDA0-32EA-4bbc-A7CD-26FF36801BE1")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidPictureMode, Nothing)
         frmAVC.comboBoxMode.SelectedIndex = CInt(obj)
-        paramId = New Guid("088CACD9-BC8B-4d7d-B125-ED3659E6847D")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidFieldOrder, Nothing)
         frmAVC.comboBoxFieldOrder.SelectedIndex = CInt(obj)
 
-        paramId = New Guid("1DC5ABB7-E065-4161-8B55-920E48B2FA87")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidPulldown, Nothing)
         frmAVC.comboBoxPulldown.SelectedIndex = CInt(obj)
         paramId = New Guid("D0A6450B-BE88-414a-ACA0-28C843589334")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
@@ -351,7 +348,7 @@ Partial Public Class Form1
         frmAVC.checkBoxARAuto.Checked = CBool(obj)
 
         obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidBitrateMode, Nothing)
-        frmAVC.ComboBoxRC.SelectedIndex = CDec(obj)
+        frmAVC.ComboBoxRC.SelectedIndex = CInt(obj)
         obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidAVGBitrate, Nothing)
         ' NumericUpDown.Value throws ArgumentOutOfRangeException when the value is outside the
         ' control's Minimum..Maximum. Encoder values must fit the ranges set on the form.
@@ -417,11 +414,9 @@ Partial Public Class Form1
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
         frmAVC.numericBQ.Value = CInt(obj)
 
-        paramId = New Guid("97e47e0f-19d4-44b6-9d06-e4c0f3f77b49")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidRDMetric, Nothing)
         frmAVC.comboBoxRDMetric.SelectedIndex = CInt(obj)
-        paramId = New Guid("c6d8546d-d858-4104-b933-7b42849f6c62")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidMCMinBlockSize, Nothing)
         frmAVC.ComboBoxMCMinBlockSize.SelectedIndex = CInt(obj)
         paramId = New Guid("1f6d5e98-bdda-4a99-8061-5d9ee0f67909")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
@@ -430,8 +425,7 @@ Partial Public Class Form1
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
         frmAVC.numericMaxMV.Value = CInt(obj)
 
-        paramId = New Guid("d85dfb8e-6fcb-42f6-88f3-613518e6ae54")
-        obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
+        obj = encoderGraph.VideoEncoderMC.GetParamValue(clsidDeblockMode, Nothing)
         frmAVC.comboBoxDeblockMode.SelectedIndex = CInt(obj)
         paramId = New Guid("7820edce-0bd4-40cb-a159-4b9cadf64e93")
         obj = encoderGraph.VideoEncoderMC.GetParamValue(paramId, Nothing)
