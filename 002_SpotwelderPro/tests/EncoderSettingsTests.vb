@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports SpotwelderPro
 
 ''' <summary>
-''' Encoder, preset and stream type (P9 to P11), the video and audio encoder settings (P12, P13),
-''' graph viewers (P14) and options (P16). The settings dialogs reach the main window through its
+''' Encoder, preset and stream type, the video and audio encoder settings,
+''' graph viewers and options. The settings dialogs reach the main window through its
 ''' default instance, as in the program.
 ''' </summary>
 Public Class EncoderSettingsTests

@@ -1,7 +1,7 @@
 Imports SpotwelderPro
 
 ''' <summary>
-''' Open a source (P2), choose the destination (P3), import (P4) and edit (P5) subtitles, encode (P6),
+''' Open a source, choose the destination, import and edit subtitles, encode,
 ''' and the rules they rest on.
 ''' </summary>
 Public Class SourcesTests

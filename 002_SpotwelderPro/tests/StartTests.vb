@@ -1,7 +1,7 @@
 Imports SpotwelderPro
 
 ''' <summary>
-''' Start-up (P1), About (P15) and Exit (P17).
+''' Start-up, About and Exit.
 ''' </summary>
 Public Class StartTests
 

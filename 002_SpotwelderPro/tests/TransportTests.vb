@@ -1,7 +1,7 @@
 Imports SpotwelderPro
 
 ''' <summary>
-''' The player's transport (P7) and the encoding start and end points (P8).
+''' The player's transport and the encoding start and end points.
 ''' </summary>
 Public Class TransportTests
 
