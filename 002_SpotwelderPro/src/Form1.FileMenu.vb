@@ -370,17 +370,17 @@ Partial Public Class Form1
 
     Private Sub btnSubtitleSource_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSubtitleSource.Click, OpenSubtitleSourceToolStripMenuItem.Click
 
-        Dim saveDialog As OpenFileDialog
-        saveDialog = New OpenFileDialog()
+        Dim openDialog As OpenFileDialog
+        openDialog = New OpenFileDialog()
 
-        With saveDialog
+        With openDialog
             .Title = "Import Subtitle File"
             .Filter = "Spotwelder SubRip text file (*.srt)|*.srt"
             .FileName = ""
         End With
 
-        If saveDialog.ShowDialog() = DialogResult.OK Then
-            OpenSubtitleSource(saveDialog.FileName)
+        If openDialog.ShowDialog() = DialogResult.OK Then
+            OpenSubtitleSource(openDialog.FileName)
         End If
     End Sub
 End Class

@@ -37,27 +37,24 @@ Public Class MyPlayer
     ''''Renders source file
     Public Overrides Sub RenderFile(ByVal fileName As String)
         Dim vobSubAutoloader As Garleza.Utilities.Filter
-        Dim audioOutPin As Garleza.Utilities.Pin
-        Dim AudioPath As String = ""
-        Dim textSubPath As String = ""
-        Dim c_mdecoderFilter As Garleza.Utilities.Filter
-        audioOutPin = Nothing
+        Dim videoOutPin As Garleza.Utilities.Pin
+        videoOutPin = Nothing
 
         Dim connectionList As New ArrayList
         sourceFilter = AddSourceFilter(fileName, "Source Filter")
 
-        c_mdecoderFilter = Nothing
+        decoderFilter = Nothing
         Try
             Dim clsid As Guid = New Guid("BC4EB321-771F-4e9f-AF67-37C631ECA106")
 
             ' A filter file under FilterPath is tried first. If it yields Nothing, the filter is
             ' created from its class id.
-            c_mdecoderFilter = Garleza.Utilities.Filter.LoadFromFile(FilterPath & "em2vd.ax", clsid)
-            If c_mdecoderFilter Is Nothing Then
-                c_mdecoderFilter = New Garleza.Utilities.Filter(clsid)
+            decoderFilter = Garleza.Utilities.Filter.LoadFromFile(FilterPath & "em2vd.ax", clsid)
+            If decoderFilter Is Nothing Then
+                decoderFilter = New Garleza.Utilities.Filter(clsid)
             End If
-            AddFilter(c_mdecoderFilter, "MPEG-2 Decoder")
-            ActivateFilter(c_mdecoderFilter)
+            AddFilter(decoderFilter, "MPEG-2 Decoder")
+            ActivateFilter(decoderFilter)
 
         Catch
             ' Couldn't create the filter
@@ -72,9 +69,9 @@ Public Class MyPlayer
 
         ''''''Render all pins from source filter
         Dim sourceOutputList As ArrayList = sourceFilter.GetOutputPinList()
-        Dim pin As Integer
-        For pin = 0 To sourceOutputList.Count - 1
-            Render(CType(sourceOutputList(pin), Garleza.Utilities.Pin))
+        Dim i As Integer
+        For i = 0 To sourceOutputList.Count - 1
+            Render(CType(sourceOutputList(i), Garleza.Utilities.Pin))
         Next
 
         Me.RemoveDisconnectedFilters()
@@ -100,12 +97,12 @@ Public Class MyPlayer
             For Each inputPin As Garleza.Utilities.Pin In PlayerRenderer.GetInputPinList()
 
                 If inputPin.IsConnected Then
-                    audioOutPin = inputPin.GetConnectedPin
-                    Dim ownerFilter As Garleza.Utilities.Filter = audioOutPin.GetOwnerFilter
+                    videoOutPin = inputPin.GetConnectedPin
+                    Dim ownerFilter As Garleza.Utilities.Filter = videoOutPin.GetOwnerFilter
                     If ownerFilter.Name = "DirectVobSub (forced auto-loading version)" Then
                         Exit Sub
                     Else
-                        Me.Disconnect(audioOutPin)
+                        Me.Disconnect(videoOutPin)
                     End If
                 End If
 
@@ -117,7 +114,7 @@ Public Class MyPlayer
             vobSubAutoloader = New Garleza.Utilities.Filter(clsidVobSubAutoloader)
             AddFilter(vobSubAutoloader, "Subtitle filter (forced)")
             connectionList.Add(vobSubAutoloader)
-            Connection.CreateNewConnection(Me, audioOutPin, connectionList, PlayerRenderer, Nothing, True)
+            Connection.CreateNewConnection(Me, videoOutPin, connectionList, PlayerRenderer, Nothing, True)
             Me.RemoveDisconnectedFilters()
         End If
     End Sub
@@ -165,7 +162,6 @@ Public Class MyPlayer
     ''' </summary>
     Function StepFunction(ByVal frames As Integer, ByVal sec As Boolean) As Long
         Dim result As Long = 0
-        Dim mediaSeeking As Garleza.Utilities.MediaSeeking = Me.m_pMediaSeeking
 
         If frames >= 0 Then
             result = Me.CalcSearchStep(1, Math.Abs(frames))

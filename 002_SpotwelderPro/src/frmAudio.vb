@@ -1,6 +1,6 @@
 Public Class frmAudio
 
-    Private Sub Button1_Click(ByVal sender As System.Object, _
+    Private Sub btnAudioEncoderProperties_Click(ByVal sender As System.Object, _
 ByVal e As System.EventArgs) Handles btnAudioEncoderProperties.Click
         Form1.ShowAudioEncoderPropertyPage(Form1)
     End Sub
