@@ -23,7 +23,6 @@ Public Class About
     'get info about used components
     Private Sub GetComponents()
         Dim Index As Integer
-        Dim Category As String = ""
 
         ' GetFiles throws if the components folder next to the executable does not exist.
         For Each File As String In My.Computer.FileSystem.GetFiles(IO.Path.GetDirectoryName(Application.ExecutablePath) + "\components\")

@@ -147,7 +147,6 @@ Public Class MyEncoder
 #Region "user's public procedures"
     'This is who we are
     Public Function BuildEncoderGraph(ByVal fileNameIn As String, ByVal decoderType As Integer, ByRef errorText As String, ByVal streamType As Integer, ByVal UseAutoLoader As Boolean) As Boolean
-        Dim RetVal As Boolean
         Dim sourcePin As Pin = Nothing
         Dim splitterInfo As FilterInfo
         Dim cVideoRendererClsId As Guid
@@ -161,8 +160,7 @@ Public Class MyEncoder
             sourceFilter = Me.AddSourceFilter(fileNameIn, "Video Source")
         Catch ex As Exception
             errorText = ex.Message
-            RetVal = False
-            Return RetVal
+            Return False
         End Try
 
         Try
@@ -171,8 +169,7 @@ Public Class MyEncoder
             AddGarlezaVideoAudioDecoders()
         Catch ex As Exception
             errorText = ex.Message
-            RetVal = False
-            Return RetVal
+            Return False
         End Try
 
         ' Adding the video renderer
@@ -190,9 +187,8 @@ Public Class MyEncoder
             ' source wins. A candidate that fails to connect is removed and disposed, so the next
             ' one starts from the same graph.
             For Each splitterInfo In splitters
-                Dim currentSplitterInfo As FilterInfo = splitterInfo
-                cSplitterClsId = currentSplitterInfo.fltrGuid
-                splitterFilter = Filter.LoadFromFile(currentSplitterInfo.fileName, cSplitterClsId)
+                cSplitterClsId = splitterInfo.fltrGuid
+                splitterFilter = Filter.LoadFromFile(splitterInfo.fileName, cSplitterClsId)
                 If splitterFilter Is Nothing Then
                     Try
                         splitterFilter = New Filter(cSplitterClsId)
@@ -202,7 +198,7 @@ Public Class MyEncoder
                 End If
                 If splitterFilter IsNot Nothing Then
                     'adding splitter filter to graph
-                    Me.AddFilter(splitterFilter, currentSplitterInfo.fltrName)
+                    Me.AddFilter(splitterFilter, splitterInfo.fltrName)
                     'activating splitter filter
                     ActivateFilter(splitterFilter)
                     'connecting source and splitter filters
@@ -275,8 +271,7 @@ Public Class MyEncoder
                 Me.AddFilter(SubtitleFilter, "Subtitle filter")
             Catch ex As Exception
                 errorText = ex.Message
-                RetVal = False
-                Return RetVal
+                Return False
             End Try
             '************************************
 
@@ -503,11 +498,9 @@ Public Class MyEncoder
     ''' muxer this does nothing.
     ''' </summary>
     Public Sub SetMuxerInitialShift(ByVal value As Integer)
-
-        Dim i As Integer
         If Not MuxerFilter Is Nothing Then
             Dim MuxerConfig As ModuleConfig = MuxerFilter.GetConfigInterface
-            i = CInt(MuxerConfig.SetParamValue(clsidMuxerInitialShift, value))
+            MuxerConfig.SetParamValue(clsidMuxerInitialShift, value)
 
             MuxerConfig.CommitChanges()
             MuxerConfig.Dispose()
@@ -525,7 +518,6 @@ Public Class MyEncoder
         ' The preview needs a finished chain. It hangs infTeeFilter to raw video converter to
         ' renderer off the tee, beside the encoder branch.
         If GraphIsBuilt = True And Not infTeeFilter Is Nothing Then
-            Dim cMSColorSpaceClsId As Guid
             Dim videoList As New ArrayList
 
             ' Any previous renderer and converter are removed first, so repeated calls do not
@@ -549,9 +541,7 @@ Public Class MyEncoder
 
                 '***** ADDING RAW VIDEO COLOR SPACE CONVERTER FILTER TO GRAPH
 
-                cMSColorSpaceClsId = clsidVobSubColorSpace
-
-                colorSpaceConverter = New Filter(cMSColorSpaceClsId)
+                colorSpaceConverter = New Filter(clsidVobSubColorSpace)
                 Me.AddFilter(colorSpaceConverter, "Raw Video Converter")
 
                 videoList.Add(colorSpaceConverter)

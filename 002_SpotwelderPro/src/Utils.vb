@@ -24,7 +24,7 @@ Module Utils
     Function SMPTEtoFrames(ByVal SMPTE As String, ByVal FrameLengthInSeconds As Single, Optional ByVal DropFrame As Boolean = False) As Integer
         Dim Hours, Minutes, Seconds, Frames As Integer
         Dim Time As Integer
-        Dim Total, FPS As Integer
+        Dim FPS As Integer
         Dim TotalMins As Integer
 
         ' FPS is an Integer, so a fractional rate is rounded. Example: 29.97 becomes 30.
@@ -251,8 +251,7 @@ Module Utils
         zRegions = g.MeasureCharacterRanges(szText, f, Rect, sf)
 
         ' The result is the bounding box of the whole measured range inside Rect.
-        Dim szBounds = zRegions(0).GetBounds(g)
-        Return szBounds
+        Return zRegions(0).GetBounds(g)
     End Function
 
     Private Function GetCharacterRange(ByVal szText As String, ByVal Rect As Rectangle, ByVal g As Graphics, ByVal sf As StringFormat, ByVal f As Drawing.Font, ByVal FirstChar As Integer, ByVal LastChar As Integer) As RectangleF
@@ -264,8 +263,7 @@ Module Utils
         Dim zRegions(0) As Region
         zRegions = g.MeasureCharacterRanges(szText, f, Rect, sf)
 
-        Dim szBounds = zRegions(0).GetBounds(g)
-        Return szBounds
+        Return zRegions(0).GetBounds(g)
     End Function
     Sub FillLanguageList(ByVal Combo As ComboBox, Optional ByVal Index As Integer = 0)
         ' Items are appended without clearing, so a second call duplicates the list.
@@ -373,8 +371,7 @@ Module Utils
     Function LoadSaveSRTFile(ByVal InFile As String, ByVal OutFile As String) As Boolean
         Dim SubList As List(Of clsSubtitleTemplate)
         Dim FrameLength As Single
-        Dim Message As String
-        Dim HalfList, i, iEnd As Integer
+        Dim iBlock, i, iEnd As Integer
         Dim ReadFile As String
         Dim ReadList() As String
         Dim Tokens() As String
@@ -382,13 +379,9 @@ Module Utils
         Dim iStart As Integer
         Dim iStop As Integer
         Dim iOut As Integer
-        Dim HostChar As Integer
-        Dim Style As String
+        Dim iBrace As Integer
         Dim szText As String
-        Dim TextFlag As Boolean
-        Dim CharSplitter As String
         Dim HAlign, VAlign As Integer
-        Dim Font, Size, Blur, Shad, Hide() As String
         Dim Border As Single
         Dim Encoder As System.Text.Encoding
         Dim Font_Name As String
@@ -423,8 +416,8 @@ Module Utils
             ' Cues are blocks separated by a blank CRLF line. Files with bare LF line endings come
             ' through as a single block.
             ReadList = Split(ReadFile, vbCrLf & vbCrLf)
-            For HalfList = 0 To ReadList.Length - 1
-                Tokens = Split(ReadList(HalfList), vbCrLf)
+            For iBlock = 0 To ReadList.Length - 1
+                Tokens = Split(ReadList(iBlock), vbCrLf)
                 ' A block needs at least three lines, the number, the timing and text, or it is
                 ' skipped.
                 If Tokens.GetUpperBound(0) > 1 Then
@@ -482,17 +475,17 @@ Module Utils
                     Do
                         ' Each pass cuts the first brace tag out of the text. An unclosed brace ends
                         ' the loop and leaves the text as it is.
-                        HostChar = InStr(szText, "{")
-                        If HostChar > 0 Then
-                            iStop = InStr(HostChar + 1, szText, "}")
+                        iBrace = InStr(szText, "{")
+                        If iBrace > 0 Then
+                            iStop = InStr(iBrace + 1, szText, "}")
                             If iStop = 0 Then Exit Do
-                            szText = Left(szText, HostChar - 1) & Right(szText, Len(szText) - iStop)
+                            szText = Left(szText, iBrace - 1) & Right(szText, Len(szText) - iStop)
                         Else
                             Exit Do
                         End If
                     Loop
                     SubList.Add(New clsSubtitleTemplate)
-                    SubList(SubList.Count - 1).Number = HalfList + 1
+                    SubList(SubList.Count - 1).Number = iBlock + 1
                     SubList(SubList.Count - 1).TimeIn = UnformatCues(SubripMSToFrames(Spl(0), FrameLength))
                     SubList(SubList.Count - 1).TimeOut = UnformatCues(SubripMSToFrames(Spl(1), FrameLength))
                     SubList(SubList.Count - 1).Text = szText
@@ -540,7 +533,7 @@ Module Utils
             StreamWriter.Close()
         Finally
             If Not StreamWriter Is Nothing Then
-                DirectCast(StreamWriter, IDisposable).Dispose()
+                StreamWriter.Dispose()
             End If
         End Try
         Return True

@@ -67,7 +67,7 @@ Public Class frmAVC
         'Skinned?
         If Form1.IsSkinned Then
             ' Same gray as the designer's BackColor, so a skinned window looks as designed.
-            Me.BackColor = Color.FromArgb(CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer), CType(CType(240, Byte), Integer))
+            Me.BackColor = Color.FromArgb(240, 240, 240)
         Else
             Me.BackColor = SystemColors.Control
         End If
