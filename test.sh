@@ -7,7 +7,7 @@ packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //'
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 passed=0
 failed=0
-for dll in 001_Garleza/tests/bin/Debug/net48/Garleza.Tests.dll 002_SpotwelderPro/tests/bin/Debug/net48/SpotwelderPro.Tests.dll; do
+for dll in Garleza/tests/bin/Debug/net48/Garleza.Tests.dll 002_SpotwelderPro/tests/bin/Debug/net48/SpotwelderPro.Tests.dll; do
 	[ -f "$dll" ] || continue
 	xml=$(mktemp)
 	# The runner runs from the tests' folder, so the program finds its components folder there.
