@@ -150,7 +150,6 @@ Public Class MyEncoder
         Dim sourcePin As Pin = Nothing
         Dim splitterInfo As FilterInfo
         Dim cVideoRendererClsId As Guid
-        Dim cMuxerClsId As Guid
         Dim cSplitterClsId As Guid
         Dim conn As Connection
 
@@ -249,9 +248,8 @@ Public Class MyEncoder
             ActivateFilter(outputSinkFilter)
 
             '***** ADDING Muxer FILTER TO GRAPH
-            cMuxerClsId = clsidMPEGMultiplexer
-            MuxerFilter = Filter.LoadFromFile(FilterPath + "empegmux.ax", cMuxerClsId)
-            If MuxerFilter Is Nothing Then MuxerFilter = New Filter(cMuxerClsId)
+            MuxerFilter = Filter.LoadFromFile(FilterPath + "empegmux.ax", clsidMPEGMultiplexer)
+            If MuxerFilter Is Nothing Then MuxerFilter = New Filter(clsidMPEGMultiplexer)
             Me.AddFilter(MuxerFilter, "MPEG Multiplexer")
             ActivateFilter(MuxerFilter)
 
